@@ -1,0 +1,24 @@
+Module CaptureTools
+
+    Public Sub CaptureScreenToFile(ByVal context As Form, ByVal filename As String)
+        Dim img As Bitmap = CaptureScreen(context)
+        img.Save(filename)
+    End Sub
+
+    ''' <summary>
+    ''' Copies only the primary screen, starting from its top-left corner, so other monitors are
+    ''' left out. The bitmap takes its resolution from the form's graphics.
+    ''' </summary>
+    Public Function CaptureScreen(ByVal context As Form) As Bitmap
+        Dim s As Graphics = context.CreateGraphics()
+        Dim dimensions As Size
+        With Screen.PrimaryScreen.Bounds
+            dimensions = New Size(.Width, Screen.PrimaryScreen.Bounds.Height)
+        End With
+        Dim bmp As Bitmap = New Bitmap(dimensions.Width, dimensions.Height, s)
+        Dim memoryImage As Graphics = Graphics.FromImage(bmp)
+        memoryImage.CopyFromScreen(0, 0, 0, 0, dimensions)
+        Return bmp
+    End Function
+
+End Module

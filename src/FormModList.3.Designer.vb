@@ -1,0 +1,52 @@
+Partial Class FormModList
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button_Open_Db_Folder As Button
+    Friend WithEvents PictureBox_MapImage As PictureBox
+    Friend WithEvents OpenFileDialog_Image As OpenFileDialog
+    Friend WithEvents Label_Remove_Image As Label
+    Friend WithEvents Label_List_Status As Label
+    Friend WithEvents Button_List_Map_Txt As Button
+    Friend WithEvents Label_Find_Image As Label
+    Friend WithEvents CheckBox_Search_Description As CheckBox
+    Friend WithEvents Label_Map_Link As Label
+    Friend WithEvents TextBox_Map_Link As TextBox
+    Friend WithEvents ComboBox_Soul_Box As ComboBox
+    Friend WithEvents Label_soul_box As Label
+    Friend WithEvents ComboBox_Search_Soul_Box As ComboBox
+    Friend WithEvents Label_Map_Link_Open As Label
+    Friend WithEvents Button_Download_All_Screenshots As Button
+    Friend WithEvents Button_Play_Audio As Button
+    Friend WithEvents Button_Rec_Audio As Button
+    Friend WithEvents Label_Recording As Label
+    Friend WithEvents Button_Stop_Audio As Button
+    Friend WithEvents CheckBox_Enable_Autoscan As CheckBox
+    Friend WithEvents Button_Random_Map As Button
+    Friend WithEvents ComboBox_shot_method As ComboBox
+    Friend WithEvents ComboBox_shot_hotkey As ComboBox
+    Friend WithEvents GroupBox_screenshot As GroupBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Button1 As Button
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents ComboBox_orderBy As ComboBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents CheckBox_favorite As CheckBox
+    Friend WithEvents CheckBox_Show_Favorite As CheckBox
+    Friend WithEvents Button_Download_Map_links As Button
+    Friend WithEvents MenuStrip1 As MenuStrip
+    Friend WithEvents MAPSToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ScanMapsUpdateListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RunSelectedMapToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AutscanNewMapsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents SaveCurrentMapDataToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OpenDatabaseFolderToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ShowMyFullMapsListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DownloadToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DownloadOurMapListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DownloadMapsImagesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PlayedMapsListToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CHATToolStripMenuItem As ToolStripMenuItem
+End Class

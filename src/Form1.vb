@@ -41,6 +41,10 @@ Public Class Form1
     Public AutoScanMaps As Boolean = True
     Public ChatUser As String = "anonymous"
     Public ChatChannel As String = "0"
+    ''' <summary>
+    ''' Separator of the lines in the chat server's answer.
+    ''' </summary>
+    Public Const NewLine As String = vbCrLf
     Public ShotHotkey As Integer = 11
     Public ShotMethod As Integer = 0
     'ftp
@@ -382,12 +386,6 @@ batch:
             AlertForm.Hide()
         End If
     End Sub
-    Private Async Function BackupAllMods() As Task
-        'Backup all mods from CoD mods Folder to Archivie Folder
-    End Function
-    Private Async Function InstallAllMods() As Task
-        'Install all mods from Archivi to cod Folder
-    End Function
 
     ''' <summary>
     ''' 1 when the checkbox is checked, otherwise 0. The same code goes into settings.ini and
@@ -661,10 +659,6 @@ batch:
         Timer_Exec_Routine.Enabled = True
         Timer_Exec_Routine.Start()
     End Sub
-    Public Async Function HttpSendChatMessage(user As String, channel As String, msg As String) As Task
-        ' wait 1000 ms
-        Await Task.Delay(1000)
-    End Function
 
     ' gestione eventi
     Private Sub TextBox_Cod_Folder_LostFocus(sender As Object, e As EventArgs) Handles TextBox_Cod_Folder.LostFocus
@@ -817,27 +811,6 @@ batch:
         FormModList.Show()
     End Sub
 
-    ''' <summary>
-    ''' Runs the request stored last in Exec_Routine. The async routines are started without being
-    ''' awaited.
-    ''' </summary>
-    Private Sub Timer_Exec_Routine_Tick(sender As Object, e As EventArgs) Handles Timer_Exec_Routine.Tick
-        Select Case Exec_Routine
-            Case Exec_PopulateListBoxes
-                _PopulateListBoxes()
-            Case Exec_CheckForUpdates
-                _CheckForUpdates()
-            Case Exec_downloadMod
-                _DownloadMod(modToDownload, True)
-            Case Exec_CheckForMotd
-                _CheckForMotd()
-            Case Exec_CheckForMapLink
-                _CheckForMapLink(Exec_Param_01)
-            Case Exec_DownloadMapLink
-                _DownloadMapLink()
-        End Select
-    End Sub
-
     Private Sub Label_License_Click(sender As Object, e As EventArgs) Handles Label_License.Click
         OpenLicenseFile()
     End Sub
@@ -871,49 +844,7 @@ batch:
         Timer_Exec_Routine.Enabled = True
         Timer_Exec_Routine.Start()
     End Sub
-    Private Async Function _CheckForUpdates() As Task
-        ' wait 500 ms for async operations
-        Await Task.Delay(500)
-        ' check if there is a new version
-        Dim x As New XmlDocument
-        Dim ca() As String
-        Dim web As String = ReadAppWebSite()
-        ' = Nothing also matches an empty site string.
-        If web = Nothing Then Return
-        ' current version
-        Dim latestVersion As String
-        Dim l10n As String = ResourceTools.GetCultureString(getCurrentLanguageString)
-        x.Load("http://www.modlauncher.example/Apps/" & My.Resources.Strings.AppInternalName & "/apps.xml")
-        ca = ReadAppInfos(x, "App", My.Resources.Strings.AppInternalName, l10n)
-        If ca Is Nothing Then Return
-        'release  |  type  |  version  |  language  |  desc  | download url  | info url
-        latestVersion = ca(2) 'check version match
-        If (latestVersion > AppVersion) Then
-            Me.Cursor = Cursors.Default
-            SetStatusLabel(My.Resources.Strings.NewVersionAvailable, 0)
-            MsgBox(My.Resources.Strings.NewVersionAvailable & ":  " & ca(4))
-            Await UpdateApp()
-            LogWriter.WriteDebug("Launch Update procedure...")
-            Return
-        End If
-        Me.Cursor = Cursors.Default
-        SetStatusLabel(My.Resources.Strings.NoNewVersionAvailable, 2)
-    End Function
 
-    ''' <summary>
-    ''' A dialog shown with text alone offers only OK. After launching the updater elevated, the app
-    ''' exits.
-    ''' </summary>
-    Private Async Function UpdateApp() As Task
-        Dim r As DialogResult
-        Dim file_updater As String = appPath("update\SyncUpdate.exe")
-        r = MessageBox.Show(My.Resources.Strings.InstallationMandatory)
-        If (r = Windows.Forms.DialogResult.OK) Then
-            runAsAdmin(file_updater) ' launch async process-update and close this app for updating all the sources
-            Application.Exit() ' close running project
-        End If
-        Await Task.Delay(100)
-    End Function
 
     Public Sub DownloadMapLink()
         LogWriter.WriteDebug("DownloadMapLink()")
@@ -924,27 +855,6 @@ batch:
         Timer_Exec_Routine.Enabled = True
         Timer_Exec_Routine.Start()
     End Sub
-    Private Async Function _DownloadMapLink() As Task
-        ' wait 500 ms for async operations
-        Await Task.Delay(500)
-        Dim x As New XmlDocument
-        Dim ca() As String
-        Dim web As String = ReadAppWebSite()
-        Dim urlWeb As String = web & "/maps.xml"
-        Dim urlPc As String = docPath() & "maps.xml"
-        If web = Nothing Then Return
-        ' maps.xml in docPath is overwritten by each successful download.
-        If HttpFileDownloadOver(urlWeb, urlPc) Then
-            x.Load("http://www.modlauncher.example/Apps/" & My.Resources.Strings.AppInternalName & "/apps.xml")
-            ca = ReadAppInfos(x, "App", My.Resources.Strings.AppInternalName, ResourceTools.GetCultureString(getCurrentLanguageString))
-            If ca Is Nothing Then Return
-            'release  |  type  |  version  |  language  |  desc  | download url  | info url
-            FormModList.Cursor = Cursors.Default
-            SetStatusLabel(My.Resources.Strings.MapLinkCorrectlyDownloaded, 2)
-        End If
-        FormModList.Cursor = Cursors.Default
-        SetStatusLabel(My.Resources.Strings.MapLinkNotDownloaded, 2)
-    End Function
 
     Public Sub CheckForMapLink(ByVal mapName As String)
         LogWriter.WriteDebug("CheckForMapLink()")
@@ -956,19 +866,6 @@ batch:
         Timer_Exec_Routine.Enabled = True
         Timer_Exec_Routine.Start()
     End Sub
-    Private Async Function _CheckForMapLink(mapName As String) As Task
-        ' wait 500 ms for async operations
-        Await Task.Delay(500)
-        Dim x As New XmlDocument
-        Dim ca() As String
-        Dim web As String = ReadAppWebSite()
-        If web = Nothing Then Return
-        x.Load("http://www.modlauncher.example/Apps/" & My.Resources.Strings.AppInternalName & "/apps.xml")
-        ca = ReadAppInfos(x, "App", My.Resources.Strings.AppInternalName, ResourceTools.GetCultureString(getCurrentLanguageString))
-        If ca Is Nothing Then Return
-        'release  |  type  |  version  |  language  |  desc  | download url  | info url
-        SetStatusLabel(My.Resources.Strings.CheckingForMotd, 2)
-    End Function
 
 
     Private Sub CheckForMotd()
@@ -980,25 +877,6 @@ batch:
         Timer_Exec_Routine.Enabled = True
         Timer_Exec_Routine.Start()
     End Sub
-    ''' <summary>
-    ''' Shows the description field of the app entry for the current culture as the motd.
-    ''' </summary>
-    Private Async Function _CheckForMotd() As Task
-        ' wait 500 ms for async operations
-        Await Task.Delay(500)
-        Dim x As New XmlDocument
-        Dim ca() As String
-        Dim web As String = ReadAppWebSite()
-        If web = Nothing Then Return
-        x.Load("http://www.modlauncher.example/Apps/" & My.Resources.Strings.AppInternalName & "/apps.xml")
-        ca = ReadAppInfos(x, "App", My.Resources.Strings.AppInternalName, ResourceTools.GetCultureString(getCurrentLanguageString))
-        If ca Is Nothing Then Return
-        'release  |  type  |  version  |  language  |  desc  | download url  | info url
-        ' show motd
-        ShowMotd(ca(4))
-        Me.Cursor = Cursors.Default
-        SetStatusLabel(My.Resources.Strings.CheckingForMotd, 2)
-    End Function
 
     ' scroll the motd text
     Private Sub ShowMotd(ByVal message As String)
@@ -1285,11 +1163,6 @@ batch:
         Timer_Exec_Routine.Enabled = True
         Timer_Exec_Routine.Start()
     End Sub
-    Private Async Function _DownloadMod(modName As String, ByVal isRoot As Boolean) As Task(Of Boolean)
-        ' wait 100 ms
-        Await Task.Delay(100)
-        Return True
-    End Function
 
     ''' <summary>
     ''' Typewriter ticker for the motd. Forty spaces are appended so that the text scrolls fully

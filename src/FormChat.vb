@@ -7,14 +7,16 @@ Public Class FormChat
     Dim lastMessageTime As Double = 0
     Private firstTime As Boolean = True
 
-    Private Sub FormChat_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Async Sub FormChat_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         TextBox_user.Text = Form1.ChatUser
         TextBox_channel.Text = Form1.ChatChannel
 
         Timer_refresh.Enabled = False
-        Timer_refresh.Interval = 500
+        ' 5000 ms, so one tick every 5 seconds.
+        Timer_refresh.Interval = 5000
         Timer_refresh.Start()
+        Await HttpChatRefresh(False)
 
     End Sub
 
@@ -85,15 +87,15 @@ Public Class FormChat
             firstTime = False
         End If
 
-        Try
-            HttpChatRefresh(False)
-        Catch
-
-        End Try
+        Await HttpChatRefresh(False)
 
     End Sub
 
     Private Async Sub Button_send_Click(sender As Object, e As EventArgs) Handles Button_send.Click
+        ' Only the button fills an empty user name; pressing Enter skips this default.
+        If TextBox_user.Text = "" Then
+            TextBox_user.Text = "anonymous"
+        End If
         Await HttpChatRefresh(True)
     End Sub
 

@@ -12,11 +12,11 @@ Partial Public Class FormModList
         ' Index 1 orders by last visit, index 2 by visit count, and anything else by name, all
         ' ascending.
         If ComboBox_orderBy.SelectedIndex = 1 Then
-            ModsArray = DatabaseTools.Db_GetListDatiMod(orderBy:="ultima_visita asc")
+            ModsArray = DatabaseTools.Db_GetListDatiMod(order:="ultima_visita asc")
         ElseIf ComboBox_orderBy.SelectedIndex = 2 Then
-            ModsArray = DatabaseTools.Db_GetListDatiMod(orderBy:="visite asc")
+            ModsArray = DatabaseTools.Db_GetListDatiMod(order:="visite asc")
         Else
-            ModsArray = DatabaseTools.Db_GetListDatiMod(orderBy:="nome asc")
+            ModsArray = DatabaseTools.Db_GetListDatiMod(order:="nome asc")
         End If
 
         ' With no maps in the database the grid stays empty, the count label is not touched, and
@@ -217,7 +217,7 @@ Partial Public Class FormModList
     Private Sub regHotkey()
         ' This registers Ctrl plus the key mapped from Form1.ShotHotkey. unregHotkey must use the
         ' same handle and SHOT_HOTKEY_ID to release it.
-        RegisterHotKey(Me.Handle, SHOT_HOTKEY_ID, MOD_CONTROL, hotkeyCodes.Item(Form1.ShotHotkey))
+        RegisterHotKey(Me.Handle, SHOT_HOTKEY_ID, MOD_CONTROL, hotkeyCodes(Form1.ShotHotkey))
     End Sub
 
     Private Sub unregHotkey()
@@ -232,13 +232,6 @@ Partial Public Class FormModList
         Me.Timer_Exec_Routine.Enabled = True
         Me.Timer_Exec_Routine.Start()
     End Sub
-
-    Private Async Function _PopulateListBoxes() As Task
-        Await Task.Run(
-            Sub()
-                Me.PopulateListBoxFromDb(False)
-            End Sub)
-    End Function
 
     Public Sub updateCurrentModHud(nome As String)
         ' CurrentMod is replaced with a fresh copy from the database before the row is updated.
@@ -292,31 +285,6 @@ Partial Public Class FormModList
         Return Dati_mods
     End Function
 
-
-    ' questa routine viene eseguita ad intervalli regolari
-    Private Async Sub Timer_Exec_Routine_Tick(sender As Object, e As EventArgs) Handles Timer_Exec_Routine.Tick
-        Await Task.Run(
-            Sub()
-                ' The run button stays disabled while the game is running so a second launch
-                ' cannot start, and it is enabled again once the game has closed.
-                If Form1.RunningCoD() Then
-                    ' stiamo già lanciando un mod e quindi
-                    ' disabilito il pulsante di play fino a chiusura CoD
-                    If Me.Button_List_Run_Cod.Enabled = True Then Me.Button_List_Run_Cod.Enabled = False
-                Else
-                    ' CoD non è lanciato
-                    If Me.Button_List_Run_Cod.Enabled = False Then Me.Button_List_Run_Cod.Enabled = True
-                End If
-
-
-                'nel caso ci sia un autoscan o un autoselezione in corso, non perdiamo tempo a riaprire il form
-                'questo serve a prendere tempo per fare caricare una mappa all'elfo, che altrimenti potrebbe non
-                'riuscirci e lanciare la mod di default a causa della selezione multipla
-                If SelectMultipleMods = True Then
-                    Exit Sub
-                End If
-            End Sub)
-    End Sub
 
 
     ''' <summary>

@@ -105,57 +105,6 @@ Partial Public Class FormModList
         End If
     End Sub
 
-    Private Async Function _GetAllImagesFromWeb() As Task
-        Dim fileName As String
-        Dim map_link As String
-        Dim oMod As Statics.Dati_mods
-
-        ' The error flag is cleared first so a flag left over from an earlier run does not stop
-        ' the timer below.
-        DatabaseTools.ClearDownloadImageError()
-
-        AlertForm.setTitle(My.Resources.Strings.Downloading)
-
-
-        ' disabilitiamo comandi ricerca
-        Button_Download_Map_links.Enabled = False
-        Label_Find_Image.Visible = False
-        Button_Download_All_Screenshots.Enabled = False
-
-        Try
-            ' The file listing runs off the UI thread; when awaited from the UI thread, the loop
-            ' and the control updates after it resume there.
-            Dim files = Await Task.Run(Function() My.Computer.FileSystem.GetFiles(downloads_folder_DEBUG))
-            For Each file In files
-                ' Cuts the folder prefix by length, so the folder path must end with a separator
-                ' or every name keeps a leading one.
-                fileName = file.Substring(downloads_folder_DEBUG.Length)
-                ' Replace removes every ".jpg" in the name, not only the extension; e.g.
-                ' "map1.jpg" becomes "map1".
-                oMod = DatabaseTools.Db_GetDatiModName(fileName.Replace(".jpg", ""))
-                map_link = DownloadMapImage_fromWeb(oMod.nome, False)
-            Next
-            AlertForm.enableCancelButton()
-        Catch ex As Exception
-            LogWriter.WriteDebug("GetAllImagesFromWeb(), ERROR looking file " & ": " & ex.Message)
-        End Try
-
-
-        ' enabilitiamo comandi ricerca
-        Button_Download_Map_links.Enabled = True
-        Label_Find_Image.Visible = True
-        Button_Download_All_Screenshots.Enabled = True
-
-        ' se era in cancellazione lo fa ora
-        If DatabaseTools.DownloadImageError Then
-            Timer_Exec_Routine.Enabled = False
-            Exec_Routine = 0
-        End If
-
-        AlertForm.lock_Buttons = False
-        AlertForm.HideMe()
-    End Function
-
     Private Sub GetImageFromWeb()
         ' Without a network the method returns without showing the alert or any message.
         If Not My.Computer.Network.IsAvailable Then Exit Sub

@@ -132,14 +132,14 @@ Partial Public Class FormModList
         AlertForm.HideMe()
     End Function
 
-    Private Async Sub Timer_Exec_Routine_Tick(sender As Object, e As EventArgs)
+    Private Async Sub Timer_Exec_Routine_Tick(sender As Object, e As EventArgs) Handles Timer_Exec_Routine.Tick
         ' Disabled first so the tick cannot fire again while the awaited routine is still running.
         Timer_Exec_Routine.Enabled = False
 
         Select Case Exec_Routine
-            Case CheckExecRoutineEnum.ESEGUI_POPULATE_LIST_BOXES
+            Case Exec_PopulateListBoxes
                 Await _PopulateListBoxes()
-            Case CheckExecRoutineEnum.ESEGUI_DOWNLOAD_IMMAGINI
+            Case Exec_GetAllImagesFromWeb
                 Await _GetAllImagesFromWeb()
         End Select
     End Sub

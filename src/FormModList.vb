@@ -35,6 +35,11 @@ Partial Public Class FormModList
     Public Const NAME_SEPARATOR As String = "  ->"
 
     Public Const MOD_ALT As Integer = 2
+    Public Const MOD_CONTROL As Integer = 2
+    ''' <summary>
+    ''' Passed to SetStatusLabel for the default text: written at level 0 without lowering StatusPriority.
+    ''' </summary>
+    Private Const STATUS_LABEL_PRIORITY_DEFAULT As Integer = -2
     ''' <summary>
     ''' 786 is &amp;H312, the Windows message a window receives when one of its registered hot keys
     ''' is pressed. Its wParam carries the id the key was registered with.

@@ -1,0 +1,40 @@
+Imports System.Drawing.Imaging
+Imports System.Runtime.InteropServices
+
+Namespace ScreenShot
+
+    ''' <summary>
+    ''' Saves a picture of the primary screen, or of the window in front, built on CaptureTools.
+    ''' </summary>
+    Public Class ScreenCapture
+
+        <StructLayout(LayoutKind.Sequential)>
+        Private Structure RECT
+            Public Left As Integer
+            Public Top As Integer
+            Public Right As Integer
+            Public Bottom As Integer
+        End Structure
+
+        Private Declare Function GetForegroundWindow Lib "User32.dll" () As IntPtr
+        Private Declare Function GetWindowRect Lib "User32.dll" (ByVal hwnd As IntPtr, ByRef lpRect As RECT) As Integer
+
+        Public Sub CaptureScreenToFile(ByVal filename As String, ByVal format As ImageFormat)
+            CaptureTools.CaptureScreen(FormModList).Save(filename, format)
+        End Sub
+
+        ''' <summary>
+        ''' The window's rectangle is cut out of the primary screen, so a window partly outside it
+        ''' keeps only its visible part.
+        ''' </summary>
+        Public Sub CaptureForegroundWindowToFile(ByVal filename As String, ByVal format As ImageFormat)
+            Dim r As RECT
+            GetWindowRect(GetForegroundWindow(), r)
+            Dim screen As Bitmap = CaptureTools.CaptureScreen(FormModList)
+            Dim area As Rectangle = Rectangle.Intersect(Rectangle.FromLTRB(r.Left, r.Top, r.Right, r.Bottom), New Rectangle(Point.Empty, screen.Size))
+            screen.Clone(area, screen.PixelFormat).Save(filename, format)
+        End Sub
+
+    End Class
+
+End Namespace

@@ -157,6 +157,8 @@ Module SharedFunctions
     End Function
 
     Public Function GetFileNameFromPath(pathAndFile As String) As String
+        ' Mono hands back paths joined with "/"; they are read as the "\" paths of Windows.
+        pathAndFile = pathAndFile.Replace("/", "\")
         ' With no backslash the input is already a bare file name.
         If InStr(pathAndFile, "\") <= 0 Then
             Return pathAndFile
@@ -166,6 +168,7 @@ Module SharedFunctions
     End Function
 
     Public Function GetPathFromPathAndFileName(pathAndFile As String) As String
+        pathAndFile = pathAndFile.Replace("/", "\")
         ' nessuna cartella nel path
         If InStr(pathAndFile, "\") <= 0 Then
             Return ""

@@ -383,7 +383,7 @@ batch:
             AlertForm.enableCancelButton(False)
             AlertForm.ShowMe()
             My.Computer.FileSystem.CopyDirectory((TextBox_CodMods_Folder.Text & ListBox_CodModsFolders.SelectedItem.ToString), (TextBox_MapsArchivie_Folder.Text & ListBox_CodModsFolders.SelectedItem.ToString), True)
-            AlertForm.Hide()
+            AlertForm.HideMe()
         End If
     End Sub
 
@@ -700,14 +700,15 @@ batch:
     End Function
     ' gestisce i path
     Private Sub OpenMapsArchivieFolder()
-        System.Diagnostics.Process.Start("explorer.exe ", TextBox_MapsArchivie_Folder.Text)
+        ' The path is quoted, and loses its last "\", which would escape the closing quote.
+        System.Diagnostics.Process.Start("explorer.exe ", """" & TextBox_MapsArchivie_Folder.Text.TrimEnd("\"c) & """")
     End Sub
     Private Sub OpenCodModsFolder()
-        System.Diagnostics.Process.Start("explorer.exe ", TextBox_CodMods_Folder.Text)
+        System.Diagnostics.Process.Start("explorer.exe ", """" & TextBox_CodMods_Folder.Text.TrimEnd("\"c) & """")
     End Sub
     Public Sub OpenModsUsageLogFile()
         ' Same folder and file name that the RunCoD batch appends to.
-        System.Diagnostics.Process.Start("notepad.exe ", TextBox_MapsArchivie_Folder.Text & "mod_usage_log.txt")
+        System.Diagnostics.Process.Start("notepad.exe ", """" & TextBox_MapsArchivie_Folder.Text & "mod_usage_log.txt""")
     End Sub
     Public Sub OpenLicenseFile()
         ' show info

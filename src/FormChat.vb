@@ -6,6 +6,8 @@ Public Class FormChat
     Dim lastMessage As String = ""
     Dim lastMessageTime As Double = 0
     Private firstTime As Boolean = True
+    ' number of the last chat line shown
+    Private lastLine As Integer = 0
 
     Private Async Sub FormChat_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -25,55 +27,62 @@ Public Class FormChat
     End Sub
 
     Private Async Function HttpChatRefresh(sendMessage As Boolean) As Task
+        If sendMessage Then Form1.SendChatMessage(TextBox_message.Text)
+        Try
 
-        Dim request As WebRequest
-        Dim response As WebResponse
-        Dim dataStream As Stream
-        Dim reader As StreamReader
+            Dim request As WebRequest
+            Dim response As WebResponse
+            Dim dataStream As Stream
+            Dim reader As StreamReader
 
-        request = WebRequest.Create("http://chathost.example/GetHttpChat.php") 'Warning: online resources could be diffrent!
-        request.Credentials = CredentialCache.DefaultCredentials
-        response = Await request.GetResponseAsync()
-        dataStream = response.GetResponseStream()
-        reader = New StreamReader(dataStream)
-        Dim text As String = Await reader.ReadToEndAsync()
+            request = WebRequest.Create("http://chathost.example/GetHttpChat.php") 'Warning: online resources could be diffrent!
+            request.Credentials = CredentialCache.DefaultCredentials
+            response = Await request.GetResponseAsync()
+            dataStream = response.GetResponseStream()
+            reader = New StreamReader(dataStream)
+            Dim text As String = Await reader.ReadToEndAsync()
 
-        Dim stringSeparators() As String = {Form1.NewLine}
-        Dim lineList As String() = text.Split(stringSeparators, StringSplitOptions.None)
-        Dim lineNumeber As Integer = 0
-        Dim lastLine As Integer = 0
+            Dim stringSeparators() As String = {Form1.NewLine}
+            Dim lineList As String() = text.Split(stringSeparators, StringSplitOptions.None)
+            Dim lineNumeber As Integer = 0
 
-        For Each line As String In lineList
-            Dim idx As Integer = line.IndexOf("["c)
-            ' "]" is searched only after the first "[", so a "]" earlier in the line is ignored.
-            Dim idx2 As Integer = If(idx = -1, -1, line.IndexOf("]", idx))
-            If idx <> -1 AndAlso idx2 <> -1 Then
-                ' For "12[ABC]hi", idx is 2 and idx2 is 6, so the token is "ABC".
-                Dim token As String = line.Substring(idx + 1, idx2 - idx - 1)
-                Dim messageBody As String() = line.Split(vbCrLf)
-                Dim message As String = messageBody(0)
-                ' Integer.Parse throws when this prefix is not a plain integer.
-                Dim lineInt As Integer = Integer.Parse(message.Substring(0, message.Length - idx2 - 1))
-                If lastLine < lineInt Then
-                    lastLine = lineInt
-                End If
-                ' Lines with this token still count toward lastLine but are never shown.
-                If token <> "FFFFFFFF" Then
-                    Dim chatLine As String = line.Substring(idx2 + 1)
-                    ' Each appended line must end in a line feed so the next one starts on its own
-                    ' line.
-                    If Not chatLine.EndsWith(vbLf) Then
-                        chatLine = chatLine & vbLf
+            For Each line As String In lineList
+                Dim idx As Integer = line.IndexOf("["c)
+                ' "]" is searched only after the first "[", so a "]" earlier in the line is ignored.
+                Dim idx2 As Integer = If(idx = -1, -1, line.IndexOf("]", idx))
+                If idx <> -1 AndAlso idx2 <> -1 Then
+                    ' For "12[ABC]hi", idx is 2 and idx2 is 6, so the token is "ABC".
+                    Dim token As String = line.Substring(idx + 1, idx2 - idx - 1)
+                    Dim messageBody As String() = line.Split(vbCrLf)
+                    Dim message As String = messageBody(0)
+                    ' Integer.Parse throws when the text before "[" is not a plain integer.
+                    Dim lineInt As Integer = Integer.Parse(message.Substring(0, idx))
+                    ' Only lines newer than the last one shown are appended.
+                    Dim isNew As Boolean = lastLine < lineInt
+                    If lastLine < lineInt Then
+                        lastLine = lineInt
                     End If
-                    RichTextBox_Chat.AppendText(chatLine)
+                    ' Lines with this token still count toward lastLine but are never shown.
+                    If token <> "FFFFFFFF" AndAlso isNew Then
+                        Dim chatLine As String = line.Substring(idx2 + 1)
+                        ' Each appended line must end in a line feed so the next one starts on its own
+                        ' line.
+                        If Not chatLine.EndsWith(vbLf) Then
+                            chatLine = chatLine & vbLf
+                        End If
+                        RichTextBox_Chat.AppendText(chatLine)
+                    End If
+                    lineNumeber += 1
                 End If
-                lineNumeber += 1
-            End If
-        Next
+            Next
 
-        reader.Close()
-        dataStream.Close()
-        response.Close()
+            reader.Close()
+            dataStream.Close()
+            response.Close()
+        Catch ex As Exception
+            ' a chat server that does not answer is retried on the next tick
+            LogWriter.WriteDebug("HttpChatRefresh(), ERROR: " & ex.Message)
+        End Try
     End Function
 
     Private Async Sub Timer_refresh_Tick(sender As Object, e As EventArgs) Handles Timer_refresh.Tick
@@ -201,6 +210,8 @@ Public Class FormChat
                             Form1.StartCodMod(text, False)
                         Else
                             Form1.CheckForMapLink(text)
+                            FormFtpLogin.setModName(text)
+                            FormFtpLogin.ShowMe()
                         End If
                     End If
 

@@ -579,7 +579,7 @@ Partial Public Class FormModList
 
     Public Sub OpenDatabaseFolder()
         ' The folder path is passed as the argument, so Explorer opens that folder.
-        Process.Start("explorer.exe ", docPath("database"))
+        Process.Start("explorer.exe ", """" & docPath("database") & """")
     End Sub
 
     Private Sub SelectImage()
@@ -624,7 +624,7 @@ Partial Public Class FormModList
 
             SetModPictureBox()
 
-            AlertForm.Hide()
+            AlertForm.HideMe()
         End If
     End Sub
 

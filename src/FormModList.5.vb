@@ -190,7 +190,7 @@ Partial Public Class FormModList
             AlertForm.HideMe()
 
             ' Opens the list even after a cancel, showing whatever was fetched so far.
-            Diagnostics.Process.Start("notepad.exe ", file_path)
+            Diagnostics.Process.Start("notepad.exe ", """" & file_path & """")
         End If
     End Function
 

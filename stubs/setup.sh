@@ -24,3 +24,29 @@ export appdata="$APPDATA"
 mkdir -p "$HOME/CoDWaW_MM"
 [ -e "$HOME/CoDWaW_MM/cod.bat" ] || : > "$HOME/CoDWaW_MM/cod.bat"
 chmod +x "$HOME/CoDWaW_MM/cod.bat"
+# the maker's web site and chat server (stubs/site) on this machine: the names point here, with a
+# certificate from a CA of our own that Mono trusts; the site answers from $SITE_ROOT
+SITE_NAMES="www.modlauncher.example www.caltevio.example www.mapimages.example chathost.example"
+grep -q " www.modlauncher.example" /etc/hosts || echo "127.0.0.1 $SITE_NAMES" >> /etc/hosts
+if [ ! -f "$OUT/site.pfx" ]; then
+    (cd "$OUT" &&
+     openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=Mod Launcher stand-in CA" -keyout ca.key -out ca.crt &&
+     openssl req -newkey rsa:2048 -nodes -subj "/CN=www.modlauncher.example" -keyout site.key -out site.csr &&
+     echo "subjectAltName=$(printf 'DNS:%s,' $SITE_NAMES | sed 's/,$//')" > san.ext &&
+     openssl x509 -req -in site.csr -CA ca.crt -CAkey ca.key -CAcreateserial -days 3650 -extfile san.ext -out site.crt &&
+     openssl pkcs12 -export -passout pass: -certpbe PBE-SHA1-3DES -keypbe PBE-SHA1-3DES -macalg sha1 \
+         -inkey site.key -in site.crt -out site.pfx) > /dev/null 2>&1
+fi
+cert-sync --quiet --user "$OUT/ca.crt" > /dev/null
+dotnet build "$STUBS/site" -nologo -v q -clp:ErrorsOnly > /dev/null
+[ -f "$OUT/site.pid" ] && kill "$(cat "$OUT/site.pid")" 2> /dev/null && sleep 0.5
+SITE_ROOT="${SITE_ROOT:-$STUBS/site/www}"
+mono "$STUBS/site/bin/Debug/net48/SiteServer.exe" "$SITE_ROOT" "$OUT/site.pfx" > "$OUT/site.log" 2>&1 &
+echo $! > "$OUT/site.pid"
+# an FTP server for the mod download: host ftp://127.0.0.1:2121/, user and password of $FTP_USER
+# and $FTP_PASSWORD (the program logs in with "FTP_PASSWORD_PREFIX" and the typed password)
+[ -f "$OUT/ftp.pid" ] && kill "$(cat "$OUT/ftp.pid")" 2> /dev/null && sleep 0.5
+FTP_ROOT="${FTP_ROOT:-$STUBS/site/ftp}" FTP_USER="${FTP_USER:-mapper}" FTP_PASSWORD="${FTP_PASSWORD:-maps}"
+/usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p 2121 -d "$FTP_ROOT" -u "$FTP_USER" -P "FTP_PASSWORD_PREFIX$FTP_PASSWORD" > "$OUT/ftp.log" 2>&1 &
+echo $! > "$OUT/ftp.pid"
+sleep 1

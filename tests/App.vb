@@ -1,6 +1,5 @@
 Imports System.Reflection
 Imports System.Threading
-Imports CoDWaWModLauncher.My
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -21,6 +20,26 @@ Public Module App
     Public ReadOnly Home As String = Environment.GetEnvironmentVariable("HOME")
     Public ReadOnly Game As String = Path.Combine(Home, "Game") & "/"
     Public ReadOnly Opened As String = Environment.GetEnvironmentVariable("MODLAUNCHER_OPENED")
+    Public ReadOnly SiteRoot As String = Environment.GetEnvironmentVariable("SITE_ROOT")
+    Public ReadOnly FtpRoot As String = Environment.GetEnvironmentVariable("FTP_ROOT")
+    Public ReadOnly Docs As String = Path.Combine(Home, "CoDWaW_MM") & "/"
+
+    ''' <summary>Puts a file on the stand-in site, under Apps/CoDWaWModLauncher/.</summary>
+    Public Sub Site(relativePath As String, content As String)
+        Dim file As String = Path.Combine(SiteRoot, "Apps/CoDWaWModLauncher", relativePath)
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        IO.File.WriteAllText(file, content)
+    End Sub
+
+    ''' <summary>What the explorer.exe and notepad.exe stand-ins were asked to open.</summary>
+    Public Function OpenedLines() As String()
+        Return If(IO.File.Exists(Opened), IO.File.ReadAllLines(Opened), New String() {})
+    End Function
+
+    ''' <summary>Calls a member that the program keeps to itself (an event raiser or a handler).</summary>
+    Public Function Hidden(target As Object, name As String, ParamArray args As Object()) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
+    End Function
 
     ' My.Forms keeps its default instances per thread: the program's are read on its own thread.
     Private marshal As Control
@@ -71,6 +90,8 @@ Public Module App
         Directory.CreateDirectory(Game)
         File.WriteAllText(Game & "codwaw.exe", "game")
         File.WriteAllText(Game & "d3d9.dll", "t4m")
+        Site("update/version.txt", "1.0.0" & vbCrLf & "First version" & vbCrLf)
+        Site("msg/motd-en.txt", "Welcome to the maps of the week")
         ' a map in the default archive folder, for the first start to find
         MakeMod(Path.Combine(Home, "CoDWaW_Maps"), "zm_start")
         Dim ready As New ManualResetEvent(False)
@@ -134,12 +155,21 @@ Public Module App
     Public Sub Choose(dialog As CommonDialog, choice As String)
         SyncLock answers
             answers.Enqueue(Sub(f)
-                                If TypeOf dialog Is FolderBrowserDialog Then CType(dialog, FolderBrowserDialog).SelectedPath = choice
-                                If TypeOf dialog Is FileDialog Then CType(dialog, FileDialog).FileName = choice
-                                f.DialogResult = DialogResult.OK
+                                If TypeOf dialog Is FolderBrowserDialog Then
+                                    CType(dialog, FolderBrowserDialog).SelectedPath = choice
+                                    f.DialogResult = DialogResult.OK
+                                Else
+                                    ' types the path as the file name and presses Open
+                                    AllControls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = choice
+                                    AllControls(f).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                                End If
                             End Sub)
         End SyncLock
     End Sub
+
+    Private Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
 
     ''' <summary>Runs on the program's thread.</summary>
     Public Sub UI(action As Action)
@@ -162,12 +192,32 @@ Public Module App
         Loop
     End Sub
 
-    ''' <summary>Waits until no request of the main window's exec timer is pending or running.</summary>
+    ''' <summary>
+    ''' Waits until the main window's requests have run: no exec timer pending, no scan, no progress
+    ''' window and no dialog open.
+    ''' </summary>
     Public Sub Settle()
-        Thread.Sleep(400)
-        WaitFor(Function() Not Main.Timer_Exec_Routine.Enabled AndAlso Not MyProject.Forms.AlertForm.isVisible AndAlso Not System.Windows.Forms.Application.OpenForms.OfType(Of FormModList).Any(Function(f) f.Timer_Exec_Routine.Enabled))
-        Thread.Sleep(300)
+        For i As Integer = 1 To 2
+            Thread.Sleep(400)
+            Try
+                WaitFor(Function() Busy() = "")
+            Catch ex As TimeoutException
+                Throw New TimeoutException("still busy: " & UI(Function() Busy()))
+            End Try
+        Next
     End Sub
+
+    Private Function Busy() As String
+        Dim what As String = ""
+        If Main.Timer_Exec_Routine.Enabled Then what &= "exec timer; "
+        If CBool(GetType(Form1).GetField("IsScanning", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main)) Then what &= "scan; "
+        If MyProject.Forms.AlertForm.isVisible Then what &= "progress; "
+        For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form)
+            If f.Modal Then what &= "dialog " & f.Text & "; "
+            If TypeOf f Is FormModList AndAlso CType(f, FormModList).Timer_Exec_Routine.Enabled Then what &= "maps timer; "
+        Next
+        Return what
+    End Function
 
     ''' <summary>A mod folder holding an .ff file.</summary>
     Public Function MakeMod(folder As String, name As String) As String

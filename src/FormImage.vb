@@ -6,10 +6,11 @@ Public Class FormImage
         Try
             loading = True
 
-            ' This copy is only read for its size and is then disposed.
-            Dim tmp_image As Image = Image.FromFile(imageFile)
+            ' This copy is only read for its size and is then disposed. Image.FromFile takes only
+            ' the platform's own separator (Mono's "\" mapping does not reach it).
+            Dim tmp_image As Image = Image.FromFile(imageFile.Replace("\"c, IO.Path.DirectorySeparatorChar))
 
-            PictureBox1.Image = Image.FromFile(imageFile)
+            PictureBox1.Image = Image.FromFile(imageFile.Replace("\"c, IO.Path.DirectorySeparatorChar))
             PictureBox1.Width = tmp_image.Width
             PictureBox1.Height = tmp_image.Height
 

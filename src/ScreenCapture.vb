@@ -20,7 +20,7 @@ Namespace ScreenShot
         Private Declare Function GetWindowRect Lib "User32.dll" (ByVal hwnd As IntPtr, ByRef lpRect As RECT) As Integer
 
         Public Sub CaptureScreenToFile(ByVal filename As String, ByVal format As ImageFormat)
-            CaptureTools.CaptureScreen(FormModList).Save(filename, format)
+            Save(CaptureTools.CaptureScreen(FormModList), filename, format)
         End Sub
 
         ''' <summary>
@@ -32,7 +32,14 @@ Namespace ScreenShot
             GetWindowRect(GetForegroundWindow(), r)
             Dim screen As Bitmap = CaptureTools.CaptureScreen(FormModList)
             Dim area As Rectangle = Rectangle.Intersect(Rectangle.FromLTRB(r.Left, r.Top, r.Right, r.Bottom), New Rectangle(Point.Empty, screen.Size))
-            screen.Clone(area, screen.PixelFormat).Save(filename, format)
+            Save(screen.Clone(area, screen.PixelFormat), filename, format)
+        End Sub
+
+        ''' <summary>Saved through a file stream, which takes the "\" paths of the program everywhere.</summary>
+        Private Sub Save(picture As Bitmap, filename As String, format As ImageFormat)
+            Using file As New IO.FileStream(filename, IO.FileMode.Create)
+                picture.Save(file, format)
+            End Using
         End Sub
 
     End Class

@@ -196,6 +196,7 @@ Partial Public Class Form1
             Dim reader As StreamReader = New StreamReader(webClient.OpenRead(version_url))
             Dim version As String = reader.ReadLine()
             Dim versionNews As String = reader.ReadLine()
+            reader.Close()
 
             LogWriter.WriteDebug("_CheckForUpdates() version=" & version & " versionNews=" & versionNews)
             Cursor = Cursors.Arrow
@@ -255,6 +256,7 @@ Partial Public Class Form1
             While (Not s_filelist.EndOfStream)
                 fileList.Add(s_filelist.ReadLine)
             End While
+            s_filelist.Close()
         Catch e As Exception
             LogWriter.WriteDebug("UpdateApp(), ERROR checking filelist.txt: " & e.Message)
             MsgBox(My.Resources.strings.UpdateError & ": " & e.Message)
@@ -338,6 +340,7 @@ Partial Public Class Form1
 
             Dim reader As StreamReader = New StreamReader(webClient.OpenRead(version_url))
             Dim version As String = reader.ReadToEnd()
+            reader.Close()
 
             Cursor = Cursors.Arrow
             SetStatusLabel(My.Resources.strings.Form1_DefaultStatusText, -1)

@@ -303,6 +303,7 @@ Module SharedFunctions
             Dim client As New WebClient
             Dim streamPaper As New StreamReader(client.OpenRead(address))
             Dim output As String = streamPaper.ReadToEnd()
+            streamPaper.Close()
             Form1.Cursor = Cursors.Arrow
             Form1.SetStatusLabel(My.Resources.Strings.Form1_DefaultStatusText, -1)
             Return output

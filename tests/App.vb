@@ -171,13 +171,22 @@ Public Module App
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
 
-    ''' <summary>Runs on the program's thread.</summary>
+    ''' <summary>Runs on the program's thread; a program that does not answer in a minute fails the test.</summary>
     Public Sub UI(action As Action)
-        marshal.Invoke(action)
+        UI(Function()
+               action()
+               Return True
+           End Function)
     End Sub
 
     Public Function UI(Of T)(f As Func(Of T)) As T
-        Return CType(marshal.Invoke(f), T)
+        If Not marshal.InvokeRequired Then Return f()
+        Dim call1 As IAsyncResult = marshal.BeginInvoke(f)
+        If Not call1.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(60)) Then
+            Dim open = String.Join(", ", System.Windows.Forms.Application.OpenForms.Cast(Of Form).Select(Function(x) x.GetType().Name & If(x.Modal, " (modal)", "")))
+            Throw New TimeoutException("the program did not answer; open: " & open & "; last dialog: " & Dialogs.LastOrDefault())
+        End If
+        Return CType(marshal.EndInvoke(call1), T)
     End Function
 
     Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 20)

@@ -9,6 +9,10 @@ Public Class StartTests
             Assert.True(DatabaseTools.DoesFieldExist("mods", column, "Data Source=" & Home & "/CoDWaW_MM/database/db.mdb"))
         Next
         Assert.Contains(NotepadTexts, Function(t) t.Contains("Licence"))
+        ' the site has this version: no offer, and the news once
+        Assert.Contains(NotepadTexts, Function(t) t.Contains("News"))
+        Assert.DoesNotContain(StartDialogs, Function(d) d.Contains("Update available"))
+        WaitFor(Function() Main.Label_motd.Text.StartsWith("Welcome to the maps"))
         Assert.Contains(StartDialogs, Function(d) d.Contains("codwaw.exe was not found"))
         Assert.True(StartChatShown)
         Assert.Equal("28960", UI(Function() Main.TextBox_Cod_Port.Text))

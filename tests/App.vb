@@ -125,19 +125,31 @@ Public Module App
            End Sub)
     End Sub
 
+    ' each open dialog: when it was first seen, and the answer it was given
+    Private ReadOnly seen As New Dictionary(Of Form, Tuple(Of Date, Action(Of Form)))
+
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
         For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToArray()
             If Not f.Modal OrElse Not f.Visible Then Continue For
-            Dim text As String = f.Text
-            For Each fi In f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String))
-                text &= " | " & CStr(fi.GetValue(f))
-            Next
-            Dim answer As Action(Of Form) = Nothing
-            SyncLock answers
-                Dialogs.Add(text)
-                If answers.Count > 0 Then answer = answers.Dequeue()
-            End SyncLock
-            If answer Is Nothing Then f.DialogResult = DialogResult.Cancel Else answer(f)
+            If Not seen.ContainsKey(f) Then seen(f) = Tuple.Create(Of Date, Action(Of Form))(Now, Nothing)
+            ' a dialog is answered once it has settled, and again with the same answer if it stays open
+            If Now - seen(f).Item1 < TimeSpan.FromMilliseconds(300) Then Continue For
+            Dim answer As Action(Of Form) = seen(f).Item2
+            If answer Is Nothing Then
+                Dim text As String = f.Text
+                For Each fi In f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String))
+                    text &= " | " & CStr(fi.GetValue(f))
+                Next
+                SyncLock answers
+                    Dialogs.Add(text)
+                    answer = If(answers.Count > 0, answers.Dequeue(), Sub(d) d.DialogResult = DialogResult.Cancel)
+                End SyncLock
+            End If
+            seen(f) = Tuple.Create(Now, answer)
+            answer(f)
+        Next
+        For Each gone In seen.Keys.Where(Function(f) Not f.Visible OrElse f.IsDisposed).ToArray()
+            seen.Remove(gone)
         Next
     End Sub
 

@@ -50,3 +50,5 @@ FTP_ROOT="${FTP_ROOT:-$STUBS/site/ftp}" FTP_USER="${FTP_USER:-mapper}" FTP_PASSW
 /usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p 2121 -d "$FTP_ROOT" -u "$FTP_USER" -P "FTP_PASSWORD_PREFIX$FTP_PASSWORD" > "$OUT/ftp.log" 2>&1 &
 echo $! > "$OUT/ftp.pid"
 sleep 1
+# the servers end with the script that sourced this file
+trap 'kill $(cat "$OUT/site.pid" "$OUT/ftp.pid") 2> /dev/null' EXIT

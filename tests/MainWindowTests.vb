@@ -258,11 +258,8 @@ Public Class MainWindowTests
                Main.Button_CodMods_Folder_Explore.PerformClick()
                Main.Button_Show_Mods_Usage_Log_File.PerformClick()
            End Sub)
-        WaitFor(Function() OpenedLines().Length >= 3)
-        Dim opened = OpenedLines()
-        Assert.Contains("explorer.exe " & ArchiveDir().TrimEnd("\"c), opened)
-        Assert.Contains("explorer.exe " & ModsDir().TrimEnd("\"c), opened)
-        Assert.Contains("notepad.exe " & ArchiveDir() & "mod_usage_log.txt", opened)
+        Dim expected = {"explorer.exe " & ArchiveDir().TrimEnd("\"c), "explorer.exe " & ModsDir().TrimEnd("\"c), "notepad.exe " & ArchiveDir() & "mod_usage_log.txt"}
+        WaitFor(Function() expected.All(Function(line) OpenedLines().Contains(line)))
         For Each item In {Main.ViewHelpToolStripMenuItem, Main.ViewUpdateNotesToolStripMenuItem, Main.ViewLicenseToolStripMenuItem}
             UI(Sub() item.PerformClick())
             Assert.True(UI(Function() Notepad.Visible))

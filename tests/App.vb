@@ -95,10 +95,16 @@ Public Module App
         ' a map in the default archive folder, for the first start to find
         MakeMod(Path.Combine(Home, "CoDWaW_Maps"), "zm_start")
         Dim ready As New ManualResetEvent(False)
+        Dim uiError As Exception = Nothing
         Dim uiThread As New Thread(Sub()
-                                 marshal = New Control()
-                                 marshal.CreateControl()
+                                 Try
+                                     marshal = New Control()
+                                     marshal.CreateControl()
+                                 Catch ex As Exception
+                                     uiError = ex
+                                 End Try
                                  ready.Set()
+                                 If uiError IsNot Nothing Then Return
                                  Dim pad = MyProject.Forms.FormNotepad.RichTextBox_Message
                                  AddHandler System.Windows.Forms.Application.Idle, Sub()
                                                                   If pad.Visible AndAlso Not NotepadTexts.Contains(pad.Text) Then NotepadTexts.Add(pad.Text)
@@ -112,6 +118,7 @@ Public Module App
         uiThread.IsBackground = True
         uiThread.Start()
         ready.WaitOne()
+        If uiError IsNot Nothing Then Throw New InvalidOperationException("no window could be made", uiError)
         WaitFor(Function() System.Windows.Forms.Application.OpenForms.OfType(Of Form1).Any(), 60)
         Main = UI(Function() MyProject.Forms.Form1)
         WaitFor(Function() MyProject.Forms.FormChat.Visible, 60)
@@ -215,17 +222,19 @@ Public Module App
 
     ''' <summary>
     ''' Waits until the main window's requests have run: no exec timer pending, no scan, no progress
-    ''' window and no dialog open.
+    ''' window, no dialog open and no process that it started (cod.bat) still starting, for 0.8 s on
+    ''' end (a flow may pause briefly between two dialogs; Linux refuses to rewrite a file while it
+    ''' is being started).
     ''' </summary>
     Public Sub Settle()
-        For i As Integer = 1 To 2
-            Thread.Sleep(400)
-            Try
-                WaitFor(Function() Busy() = "")
-            Catch ex As TimeoutException
-                Throw New TimeoutException("still busy: " & UI(Function() Busy()))
-            End Try
-        Next
+        Dim until As Date = Now.AddSeconds(40)
+        Dim quiet As Integer = 0
+        Do While quiet < 8
+            Thread.Sleep(100)
+            Dim what As String = UI(Function() Busy())
+            quiet = If(what = "", quiet + 1, 0)
+            If quiet = 0 AndAlso Now > until Then Throw New TimeoutException("still busy: " & what)
+        Loop
     End Sub
 
     Private Function Busy() As String
@@ -236,6 +245,15 @@ Public Module App
         For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of Form)
             If f.Modal Then what &= "dialog " & f.Text & "; "
             If TypeOf f Is FormModList AndAlso CType(f, FormModList).Timer_Exec_Routine.Enabled Then what &= "maps timer; "
+        Next
+        ' /proc/<pid>/stat: "pid (name) state ppid ..."
+        Dim self As String = Process.GetCurrentProcess().Id.ToString()
+        For Each stat In Directory.GetDirectories("/proc").Select(Function(d) d & "/stat").Where(AddressOf File.Exists)
+            Try
+                Dim fields As String() = File.ReadAllText(stat).Split(")"c).Last().Trim().Split(" "c)
+                If fields(1) = self AndAlso fields(0) <> "Z" Then what &= "process " & stat & "; "
+            Catch ex As IOException
+            End Try
         Next
         Return what
     End Function

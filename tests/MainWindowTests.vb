@@ -241,10 +241,12 @@ Public Class MainWindowTests
         Assert.Equal(before + 1, DatabaseTools.Db_GetDatiMod("zm_run").visite)
         Assert.Equal(before + 1, UI(Function() ModList.DataGridView_Maps.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("map").Value) = "zm_run").Cells("visits").Value))
         Assert.Equal("IS PLAYING *** [zm_run]", Main.CurrentMessage)
+        Settle()
 
         Answer(DialogResult.OK)
         UI(Sub() Main.Button_startCodMp.PerformClick())
         Assert.Contains("""CoDWaWmp.exe"" +set net_port 28961 +set r_fullscreen 1", File.ReadAllText(Docs & "cod.bat"))
+        Settle()
         UI(Sub() Main.Button_startCodSp.PerformClick())
         Assert.Contains("""codwaw.exe"" +set net_port 28961 +set r_fullscreen 1", File.ReadAllText(Docs & "cod.bat"))
         Settle()

@@ -364,6 +364,7 @@ Partial Public Class Form1
         Dim updateDatabase As Boolean = False
         If answer = vbCancel Then
             FormModList.Cursor = Cursors.Arrow
+            SetStatusLabel(My.Resources.strings.Form1_DefaultStatusText, -1)
             Exit Function
         End If
         If answer = vbYes Then updateDatabase = True
@@ -510,7 +511,7 @@ Partial Public Class Form1
                     Else
                         AlertForm.setInfoMessage(My.Resources.strings.DownloadMod_scanningFolder & " " & files(i))
                         Await Task.Delay(100)
-                        _DownloadMod(files(i), False)
+                        Await _DownloadMod(modName & "/" & files(i), False)
                     End If
                 Next
             End Using

@@ -412,6 +412,7 @@ Partial Class Form1
         'ComboBox_Language
         '
         Me.ComboBox_Language.DropDownHeight = 108
+        Me.ComboBox_Language.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         resources.ApplyResources(Me.ComboBox_Language, "ComboBox_Language")
         Me.ComboBox_Language.FormattingEnabled = True
         Me.ComboBox_Language.Name = "ComboBox_Language"

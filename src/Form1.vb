@@ -1331,6 +1331,6 @@ batch:
     End Sub
 
     Private Sub ScansionaCartelleEAggiornaListeToolStripMenuItem_MouseLeave(sender As Object, e As EventArgs) Handles ScansionaCartelleEAggiornaListeToolStripMenuItem.MouseLeave
-        SetStatusLabel(My.Resources.Strings.FormModList_DefaultStatusText, 0)
+        SetStatusLabel(My.Resources.Strings.Form1_DefaultStatusText, 0)
     End Sub
 End Class

@@ -208,6 +208,21 @@ Public Module App
         Return CType(marshal.EndInvoke(call1), T)
     End Function
 
+    ''' <summary>Clicks the middle of a control and presses keys through the X server (xdotool), as a user does.</summary>
+    Public Sub ClickAndType(c As Control, ParamArray keys As String())
+        Dim p As Point = UI(Function()
+                                ' no window manager here: the window is brought up and focused as a click would
+                                c.FindForm().BringToFront()
+                                c.Focus()
+                                Return c.PointToScreen(New Point(c.Width \ 2, c.Height \ 2))
+                            End Function)
+        XdoTool("mousemove " & p.X & " " & p.Y & " click 1 sleep 1 key " & String.Join(" sleep 1 key ", keys) & " sleep 1")
+    End Sub
+
+    Public Sub XdoTool(arguments As String)
+        Process.Start("xdotool", arguments).WaitForExit()
+    End Sub
+
     Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 20)
         Dim until As Date = Now.AddSeconds(seconds)
         Do

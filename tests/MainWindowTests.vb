@@ -270,15 +270,18 @@ Public Class MainWindowTests
         UI(Sub() Notepad.Button_Close.PerformClick())
     End Sub
 
-    ''' <summary>A10: Italian changes the window's texts and the documents.</summary>
+    ''' <summary>A10: Italian, chosen with the keyboard, changes the window's texts and the documents and is kept on close.</summary>
     <Fact>
     Public Sub ItalianChangesTextsAndDocuments()
-        UI(Sub() Main.ComboBox_Language.SelectedIndex = 1)
+        Settle()
+        ClickAndType(Main.ComboBox_Language, "Down", "Return")
         Try
-            Assert.Equal("Archivio mappe", UI(Function() Main.GroupBox3.Text))
+            WaitFor(Function() Main.GroupBox3.Text = "Archivio mappe")
             Assert.Equal("Elimina", UI(Function() Main.Button_Delete_CodMod.Text))
             UI(Sub() Main.OpenLicenseFile())
             Assert.Contains("Licenza", UI(Function() Notepad.RichTextBox_Message.Text))
+            UI(Sub() Hidden(Main, "OnClosing", New ComponentModel.CancelEventArgs()))
+            Assert.Equal("1", File.ReadAllLines(Docs & "settings.ini")(5))
         Finally
             UI(Sub() Main.ComboBox_Language.SelectedIndex = 0)
             Settle()
@@ -294,6 +297,17 @@ Public Class MainWindowTests
         Assert.Equal("Scan the folders and refresh the lists", UI(Function() Main.Label_Status.Text))
         UI(Sub() Hidden(Main.Button_Refresh, "OnMouseLeave", EventArgs.Empty))
         Assert.Equal("Ready", UI(Function() Main.Label_Status.Text))
+        UI(Sub()
+               Hidden(Main.ScansionaCartelleEAggiornaListeToolStripMenuItem, "OnMouseEnter", EventArgs.Empty)
+               Hidden(Main.ScansionaCartelleEAggiornaListeToolStripMenuItem, "OnMouseLeave", EventArgs.Empty)
+           End Sub)
+        Assert.Equal("Ready", UI(Function() Main.Label_Status.Text))
+        ' Cancel to the map list question gives the tips back
+        Answer(DialogResult.Cancel)
+        UI(Sub() Main.DownloadMapLink())
+        Settle()
+        UI(Sub() Hidden(Main.Button_Refresh, "OnMouseEnter", EventArgs.Empty))
+        Assert.Equal("Scan the folders and refresh the lists", UI(Function() Main.Label_Status.Text))
         UI(Sub()
                Main.SetStatusLabel("Downloading", 2)
                Hidden(Main.Button_Refresh, "OnMouseEnter", EventArgs.Empty)

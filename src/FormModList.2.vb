@@ -25,6 +25,7 @@ Partial Public Class FormModList
         SharedFunctions.SetLabelTextRightAligned(Label_Num_Mods, " ")
 
         AutscanNewMapsToolStripMenuItem.Checked = Form1.AutoScanMaps
+        CheckBox_Enable_Autoscan.Checked = Form1.AutoScanMaps
 
         ' The order of each array sets the item indexes that SetSearchCombobox later mirrors
         ' position by position, so reordering here shifts both lists together.

@@ -74,6 +74,12 @@ Partial Public Class FormModList
                     End If
                 End If
 
+                If Me.ComboBox_Search_Pozioni.SelectedIndex > 0 Then
+                    If Dati_mods.pozioni <> Me.ComboBox_Search_Pozioni.SelectedIndex Then
+                        keepMod = False
+                    End If
+                End If
+
                 If Me.ComboBox_Search_Difficolta.SelectedIndex > 0 Then
                     If Dati_mods.difficolta <> Me.ComboBox_Search_Difficolta.SelectedIndex Then
                         keepMod = False
@@ -234,18 +240,20 @@ Partial Public Class FormModList
     End Sub
 
     Public Sub updateCurrentModHud(nome As String)
-        ' CurrentMod is replaced with a fresh copy from the database before the row is updated.
-        CurrentMod = DatabaseTools.Db_GetDatiMod(nome)
+        ' The map's row is updated from a fresh copy from the database; CurrentMod, the selected
+        ' map, is replaced with it only when it is that map.
+        Dim datiMod As Dati_mods = DatabaseTools.Db_GetDatiMod(nome)
+        If CurrentMod.nome = nome Then CurrentMod = datiMod
 
         For i = 0 To Me.DataGridView_Maps.Rows.Count - 1
             ' Rows whose map cell is Nothing are skipped, and only the first row with a matching
             ' name is updated.
             If Me.DataGridView_Maps.Rows(i).Cells("map").Value IsNot Nothing Then
                 If Me.DataGridView_Maps.Rows(i).Cells("map").Value.ToString = nome Then
-                    Me.DataGridView_Maps.Rows(i).Cells("title").Value = CurrentMod.titolo
-                    Me.DataGridView_Maps.Rows(i).Cells("visits").Value = CurrentMod.visite
-                    Me.DataGridView_Maps.Rows(i).Cells("last_visit").Value = db2dateClass(CurrentMod.ultima_visita)
-                    SetLabelTextRightAligned(Label_Visite, My.Resources.Strings.Played & " " & CurrentMod.visite & " " & My.Resources.Strings.Times & ", " & db2data(CurrentMod.ultima_visita))
+                    Me.DataGridView_Maps.Rows(i).Cells("title").Value = datiMod.titolo
+                    Me.DataGridView_Maps.Rows(i).Cells("visits").Value = datiMod.visite
+                    Me.DataGridView_Maps.Rows(i).Cells("last_visit").Value = db2dateClass(datiMod.ultima_visita)
+                    If CurrentMod Is datiMod Then SetLabelTextRightAligned(Label_Visite, My.Resources.Strings.Played & " " & CurrentMod.visite & " " & My.Resources.Strings.Times & ", " & db2data(CurrentMod.ultima_visita))
                     ' exit loop
                     Exit For
                 End If
@@ -413,11 +421,10 @@ Partial Public Class FormModList
 
         maxRow = Me.DataGridView_Maps.Rows.Count()
 
-        min = 1
+        min = 0
 
         MyRandom = New Random()
-        ' Random.Next excludes its upper bound, so with 10 rows the index falls in 1 to 9. With a
-        ' single row it returns 1, which DataGridView_Maps_SelectRowIndex clamps back to 0.
+        ' Random.Next excludes its upper bound, so with 10 rows the index falls in 0 to 9.
         random_index = MyRandom.Next(min, maxRow)
 
         DataGridView_Maps_SelectRowIndex(random_index)
@@ -556,8 +563,13 @@ Partial Public Class FormModList
 
     Private Function getModNameFromList(Optional row As String = "") As String
         Dim nome As String
-        ' SelectedRows(0) must exist, so this throws when no row is selected.
-        nome = Me.DataGridView_Maps.SelectedRows(0).Cells("map").Value.ToString()
+        ' Without a row the selected one is read: SelectedRows(0) must exist, so this throws when
+        ' no row is selected.
+        If row = "" Then
+            nome = Me.DataGridView_Maps.SelectedRows(0).Cells("map").Value.ToString()
+        Else
+            nome = Me.DataGridView_Maps.Rows(CInt(row)).Cells("map").Value.ToString()
+        End If
         Return nome
     End Function
 

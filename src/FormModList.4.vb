@@ -526,7 +526,9 @@ Partial Public Class FormModList
     End Sub
 
     Private Sub DataGridView_Maps_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView_Maps.CellClick
-        Dim str = getModNameFromList("")
+        ' The event names the clicked row; the selection may still be the row being left.
+        If e.RowIndex < 0 Then Exit Sub
+        Dim str = getModNameFromList(e.RowIndex)
         GetSelectedModData(str)
     End Sub
 
@@ -534,7 +536,7 @@ Partial Public Class FormModList
         ' RowEnter can fire while the grid is empty; errors while loading a row are ignored.
         If (DataGridView_Maps.RowCount = 0) Then Exit Sub
         Try
-            Dim str = getModNameFromList("")
+            Dim str = getModNameFromList(e.RowIndex)
 
             GetSelectedModData(str)
         Catch ex As Exception

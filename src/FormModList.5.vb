@@ -92,7 +92,8 @@ Partial Public Class FormModList
                 modData.mod_path = Form1.GetCodModsFolder()
                 modData.id = Db_CheckIfModExists(fileName)
 
-                Dim imageExtension As String = CheckIfMapImageExists(modData.mod_path, fileName)
+                ' Pictures are kept in the archive folder, for the maps of both folders.
+                Dim imageExtension As String = CheckIfMapImageExists(Form1.GetArchivieFolder(), fileName)
                 If (imageExtension <> Nothing) Then
                     modData.immagine = fileName & "." & imageExtension
                 End If

@@ -43,14 +43,25 @@ Public Class MapsTests
         UI(Sub() m.Close())
         Assert.Equal(1, RegisterHotKey(IntPtr.Zero, 1, FormModList.MOD_CONTROL, Keys.F12))
         UnregisterHotKey(IntPtr.Zero, 1)
+        ' a new window shows the autoscan setting in its box
+        UI(Sub()
+               Main.AutoScanMaps = True
+               Main.Button_Mod_List.PerformClick()
+           End Sub)
+        Assert.True(UI(Function() ModList.CheckBox_Enable_Autoscan.Checked))
     End Sub
 
     ''' <summary>M2: the scan stores each mod folder once, Cancel stops it, autoscan follows the folder count.</summary>
     <Fact>
     Public Sub ScanStoresModFoldersOnceAndAutoscanFollowsTheCount()
+        MakeMod(ModsDir(), "zm_scan_installed")
+        Using b As New Bitmap(4, 4)
+            b.Save(Path.Combine(Local(ArchiveDir()), "zm_scan_installed.jpg"), Imaging.ImageFormat.Jpeg)
+        End Using
         Dim m = Maps("zm_scan")
         Dim id As Integer = UI(Function() DatabaseTools.Db_CheckIfModExists("zm_scan"))
         Assert.True(id > 0)
+        Assert.Equal("zm_scan_installed.jpg", UI(Function() DatabaseTools.Db_GetDatiMod("zm_scan_installed")).immagine)
         UI(Sub() m.Button_Refresh_List.PerformClick())
         Settle()
         Assert.Equal(id, UI(Function() DatabaseTools.Db_CheckIfModExists("zm_scan")))
@@ -97,8 +108,22 @@ Public Class MapsTests
         Assert.Equal(4, d.difficolta)
         Assert.Equal("Pentagon, it's hard", d.descrizione)
 
-        Pick(m, "zm_other_edit")
+        ' the click event names its row while the selection is still the row being left; the grid
+        ' selects the row after it; a header click loads nothing
+        Dim other As Integer = Array.IndexOf(Rows(m), "zm_other_edit")
+        UI(Sub()
+               Hidden(m.DataGridView_Maps, "OnCellClick", New DataGridViewCellEventArgs(1, other))
+               Hidden(m, "DataGridView_Maps_CellClick", m.DataGridView_Maps, New DataGridViewCellEventArgs(1, -1))
+               m.DataGridView_Maps.ClearSelection()
+               m.DataGridView_Maps.Rows(other).Selected = True
+           End Sub)
         Assert.Equal("zm_other_edit", UI(Function() m.TextBox_Titolo.Text))
+        UI(Sub() m.Button_Save.PerformClick())
+        Assert.Equal("Five", UI(Function() DatabaseTools.Db_GetDatiMod("zm_edit")).titolo)
+        ' the arrow keys load the row they move to
+        Pick(m, "zm_other_edit")
+        UI(Sub() Hidden(m.DataGridView_Maps, "OnKeyDown", New KeyEventArgs(Keys.Up)))
+        Assert.Equal(Rows(m)(other - 1), UI(Function() m.GroupBox_Mod_Data.Text))
         Pick(m, "zm_edit")
         Assert.Equal("Five", UI(Function() m.TextBox_Titolo.Text))
         Assert.Equal(4, UI(Function() m.ComboBox_Difficolta.SelectedIndex))
@@ -124,6 +149,7 @@ Public Class MapsTests
         UI(Sub()
                m.TextBox_Descrizione.Text = "a hidden moon base"
                m.ComboBox_Dimensione.SelectedIndex = 3
+               m.ComboBox_Pozioni.SelectedIndex = 2
                m.Button_Save.PerformClick()
                m.CheckBox_favorite.Checked = True
            End Sub)
@@ -149,6 +175,12 @@ Public Class MapsTests
         Assert.Contains("zm_find_alpha", Rows(m))
         UI(Sub()
                m.ComboBox_Search_Dimensione.SelectedIndex = 3
+               m.Button_Search.PerformClick()
+           End Sub)
+        Assert.Equal({"zm_find_beta"}, Rows(m))
+        UI(Sub()
+               m.Button_Search_Reset_Fields.PerformClick()
+               m.ComboBox_Search_Pozioni.SelectedIndex = 2
                m.Button_Search.PerformClick()
            End Sub)
         Assert.Equal({"zm_find_beta"}, Rows(m))
@@ -184,10 +216,42 @@ Public Class MapsTests
     ''' <summary>M7, M8: a random map is selected; the selected map runs from the button, double click, Enter and menu.</summary>
     <Fact>
     Public Sub RandomAndRunSelectTheMapToRun()
+        MakeMod(ModsDir(), "zm_rand_installed")
         Dim m = Maps("zm_rand1", "zm_rand2", "zm_rand3")
         UI(Sub() m.Button_Random_Map.PerformClick())
         Dim chosen As String = UI(Function() CStr(m.DataGridView_Maps.SelectedRows(0).Cells("map").Value))
         Assert.Equal(chosen, UI(Function() m.GroupBox_Mod_Data.Text))
+        ' every row can come up, the first one too
+        Dim picked As New HashSet(Of Integer)
+        For i As Integer = 1 To 2000
+            picked.Add(UI(Function()
+                              m.Button_Random_Map.PerformClick()
+                              Return m.DataGridView_Maps.SelectedRows(0).Index
+                          End Function))
+            If picked.Contains(0) AndAlso picked.Count > 1 Then Exit For
+        Next
+        Assert.Contains(0, picked)
+
+        ' a map run from the main window's mods list leaves the selected archived map to run from
+        ' the archive list: copied before and removed after
+        Pick(m, "zm_rand1")
+        UI(Sub() Main.Button_Refresh.PerformClick())
+        Settle()
+        UI(Sub()
+               Main.ListBox_CodModsFolders.ClearSelected()
+               Main.ListBox_CodModsFolders.SelectedItem = "zm_rand_installed"
+           End Sub)
+        Answer(DialogResult.OK)
+        UI(Sub() Main.Button_RunFromCodMods.PerformClick())
+        Settle()
+        UI(Sub()
+               Main.ListBox_MapsArchivieFolders.ClearSelected()
+               Main.ListBox_MapsArchivieFolders.SelectedItem = "zm_rand1"
+           End Sub)
+        Answer(DialogResult.OK)
+        UI(Sub() Hidden(Main.ListBox_MapsArchivieFolders, "OnDoubleClick", EventArgs.Empty))
+        Assert.Contains("xcopy """ & ArchiveDir() & "zm_rand1\*""", File.ReadAllText(Docs & "cod.bat"))
+        Settle()
 
         Pick(m, "zm_rand2")
         Answer(DialogResult.OK)

@@ -240,14 +240,12 @@ Public Class MapsTests
         UI(Sub()
                Main.ListBox_CodModsFolders.ClearSelected()
                Main.ListBox_CodModsFolders.SelectedItem = "zm_rand_installed"
+               Main.ListBox_MapsArchivieFolders.ClearSelected()
+               Main.ListBox_MapsArchivieFolders.SelectedItem = "zm_rand1"
            End Sub)
         Answer(DialogResult.OK)
         UI(Sub() Main.Button_RunFromCodMods.PerformClick())
         Settle()
-        UI(Sub()
-               Main.ListBox_MapsArchivieFolders.ClearSelected()
-               Main.ListBox_MapsArchivieFolders.SelectedItem = "zm_rand1"
-           End Sub)
         Answer(DialogResult.OK)
         UI(Sub() Hidden(Main.ListBox_MapsArchivieFolders, "OnDoubleClick", EventArgs.Empty))
         Assert.Contains("xcopy """ & ArchiveDir() & "zm_rand1\*""", File.ReadAllText(Docs & "cod.bat"))

@@ -4,7 +4,7 @@
 STUBS="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
 OUT="$STUBS/out"
 mkdir -p "$OUT/bin"
-gcc -shared -fPIC -O2 -o "$OUT/libUser32.dll.so" "$STUBS/native/user32.c" -lX11
+gcc -shared -fPIC -O2 -o "$OUT/libUser32.dll.so" "$STUBS/native/user32.c" -lX11 -lpthread
 gcc -shared -fPIC -O2 -o "$OUT/libwinmm.dll.so" "$STUBS/native/winmm.c"
 # the program starts "explorer.exe " and "notepad.exe ", trailing space included
 cp "$STUBS/shell/open.sh" "$OUT/bin/explorer.exe "

@@ -339,13 +339,14 @@ Public Class MapsTests
         UI(Sub() m.Button_Stop_Audio.PerformClick())
     End Sub
 
-    ''' <summary>M13: the hot key message takes a screenshot as the map's picture; key and method are kept.</summary>
+    ''' <summary>M13: the hot key, pressed through the X server, takes a screenshot as the map's picture; key and method are kept.</summary>
     <Fact>
     Public Sub HotKeyTakesAScreenshotOfTheSelectedMap()
         Dim m = Maps("zm_shot")
         Pick(m, "zm_shot")
-        UI(Sub() Hidden(m, "WndProc", Message.Create(m.Handle, FormModList.WM_HOTKEY, New IntPtr(100), IntPtr.Zero)))
         Dim jpg As String = Path.Combine(Local(ArchiveDir()), "zm_shot.jpg")
+        XdoTool("key ctrl+F12")
+        WaitFor(Function() File.Exists(jpg))
         Using shot = Image.FromFile(jpg)
             Assert.Equal(Screen.PrimaryScreen.Bounds.Size, shot.Size)
         End Using
@@ -363,8 +364,8 @@ Public Class MapsTests
         Assert.Equal("1", lines(11))
         Assert.Equal(0, RegisterHotKey(IntPtr.Zero, 1, FormModList.MOD_CONTROL, Keys.F4))
         File.Delete(jpg)
-        UI(Sub() Hidden(m, "WndProc", Message.Create(m.Handle, FormModList.WM_HOTKEY, New IntPtr(100), IntPtr.Zero)))
-        Assert.True(File.Exists(jpg))
+        XdoTool("key ctrl+F4")
+        WaitFor(Function() File.Exists(jpg))
         UI(Sub()
                m.ComboBox_shot_hotkey.SelectedIndex = 11
                m.ComboBox_shot_method.SelectedIndex = 0

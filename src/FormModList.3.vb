@@ -253,7 +253,7 @@ Partial Public Class FormModList
                     Me.DataGridView_Maps.Rows(i).Cells("title").Value = datiMod.titolo
                     Me.DataGridView_Maps.Rows(i).Cells("visits").Value = datiMod.visite
                     Me.DataGridView_Maps.Rows(i).Cells("last_visit").Value = db2dateClass(datiMod.ultima_visita)
-                    If CurrentMod Is datiMod Then SetLabelTextRightAligned(Label_Visite, My.Resources.Strings.Played & " " & CurrentMod.visite & " " & My.Resources.Strings.Times & ", " & db2data(CurrentMod.ultima_visita))
+                    If CurrentMod.nome = nome Then SetLabelTextRightAligned(Label_Visite, My.Resources.Strings.Played & " " & CurrentMod.visite & " " & My.Resources.Strings.Times & ", " & db2data(CurrentMod.ultima_visita))
                     ' exit loop
                     Exit For
                 End If

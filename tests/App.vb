@@ -208,6 +208,16 @@ Public Module App
         Return CType(marshal.EndInvoke(call1), T)
     End Function
 
+    ''' <summary>Selects only these items of a list.</summary>
+    Public Sub SelectOnly(list As ListBox, ParamArray names As String())
+        UI(Sub()
+               list.ClearSelected()
+               For Each n In names
+                   list.SetSelected(list.Items.IndexOf(n), True)
+               Next
+           End Sub)
+    End Sub
+
     ''' <summary>Clicks the middle of a control and presses keys through the X server (xdotool), as a user does.</summary>
     Public Sub ClickAndType(c As Control, ParamArray keys As String())
         Dim p As Point = UI(Function()

@@ -6,15 +6,6 @@ Public Class MainWindowTests
         Return UI(Function() list.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray())
     End Function
 
-    Private Sub SelectOnly(list As ListBox, ParamArray names As String())
-        UI(Sub()
-               list.ClearSelected()
-               For Each n In names
-                   list.SetSelected(list.Items.IndexOf(n), True)
-               Next
-           End Sub)
-    End Sub
-
     Private Sub Refresh()
         Settle()
         UI(Sub() Main.Button_Refresh.PerformClick())

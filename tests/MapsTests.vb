@@ -237,12 +237,8 @@ Public Class MapsTests
         Pick(m, "zm_rand1")
         UI(Sub() Main.Button_Refresh.PerformClick())
         Settle()
-        UI(Sub()
-               Main.ListBox_CodModsFolders.ClearSelected()
-               Main.ListBox_CodModsFolders.SelectedItem = "zm_rand_installed"
-               Main.ListBox_MapsArchivieFolders.ClearSelected()
-               Main.ListBox_MapsArchivieFolders.SelectedItem = "zm_rand1"
-           End Sub)
+        SelectOnly(Main.ListBox_CodModsFolders, "zm_rand_installed")
+        SelectOnly(Main.ListBox_MapsArchivieFolders, "zm_rand1")
         Answer(DialogResult.OK)
         UI(Sub() Main.Button_RunFromCodMods.PerformClick())
         Settle()

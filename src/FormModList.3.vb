@@ -347,9 +347,6 @@ Partial Public Class FormModList
     End Sub
 
     Private Sub SetSelectedModData()
-        ' The name comes from the selected grid row, not from CurrentMod, so a row must be
-        ' selected when saving.
-        CurrentMod.nome = getModNameFromList()
         CurrentMod.dimensione = Me.ComboBox_Dimensione.SelectedIndex
         CurrentMod.porte = Me.ComboBox_Porte.SelectedIndex
         CurrentMod.pozioni = Me.ComboBox_Pozioni.SelectedIndex

@@ -107,9 +107,12 @@ Public Class MapsTests
         Assert.Equal("Five", d.titolo)
         Assert.Equal(4, d.difficolta)
         Assert.Equal("Pentagon, it's hard", d.descrizione)
+        UI(Sub() m.CheckBox_favorite.Checked = True)
+        Assert.Equal(1, UI(Function() DatabaseTools.Db_GetDatiMod("zm_edit")).favorite)
 
-        ' the click event names its row while the selection is still the row being left; the grid
-        ' selects the row after it; a header click loads nothing
+        ' the click event names its row while the selection is still the row being left (a
+        ' favourite, the clicked map is not); the grid selects the row after it; a header click
+        ' loads nothing
         Dim other As Integer = Array.IndexOf(Rows(m), "zm_other_edit")
         UI(Sub()
                Hidden(m.DataGridView_Maps, "OnCellClick", New DataGridViewCellEventArgs(1, other))
@@ -118,6 +121,8 @@ Public Class MapsTests
                m.DataGridView_Maps.Rows(other).Selected = True
            End Sub)
         Assert.Equal("zm_other_edit", UI(Function() m.TextBox_Titolo.Text))
+        Assert.Equal(0, UI(Function() DatabaseTools.Db_GetDatiMod("zm_other_edit")).favorite)
+        Assert.Equal(1, UI(Function() DatabaseTools.Db_GetDatiMod("zm_edit")).favorite)
         UI(Sub() m.Button_Save.PerformClick())
         Assert.Equal("Five", UI(Function() DatabaseTools.Db_GetDatiMod("zm_edit")).titolo)
         ' the arrow keys load the row they move to
@@ -137,8 +142,6 @@ Public Class MapsTests
                m.SaveCurrentMapDataToolStripMenuItem.PerformClick()
            End Sub)
         Assert.Equal(2, UI(Function() DatabaseTools.Db_GetDatiMod("zm_edit")).porte)
-        UI(Sub() m.CheckBox_favorite.Checked = True)
-        Assert.Equal(1, UI(Function() DatabaseTools.Db_GetDatiMod("zm_edit")).favorite)
     End Sub
 
     ''' <summary>M5, M6: search by text, description, option, new and favourite maps; Reset; order.</summary>

@@ -439,7 +439,7 @@ Partial Public Class Form1
             Dim link As String = ""
 
             If st > 0 Then
-                link = res.Substring(st - 1, (res.Length - (st + 1)))
+                link = res.Substring(st - 1)
                 st = InStr(1, link, vbCr, vbBinaryCompare)
                 If st > 0 Then link = link.Substring(0, st)
 

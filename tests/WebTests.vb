@@ -82,10 +82,18 @@ Public Class WebTests
         Settle()
         Assert.Equal("http://maps.example/zm_linked", UI(Function() DatabaseTools.Db_GetDatiMod("zm_linked")).link)
 
-        Dim count As Integer = Dialogs.Count
-        UI(Sub() Main.CheckForMapLink("zm_web_only"))
-        Settle()
-        Assert.DoesNotContain(Dialogs.Skip(count), Function(d) d.Contains("No download link"))
+        ' the last line's link opens whole: a program at its path, from this folder, stands for the
+        ' browser
+        Dim browser As String = Path.Combine(Environment.CurrentDirectory, "http:/maps.example/zm_web_only")
+        Directory.CreateDirectory(Path.GetDirectoryName(browser))
+        File.WriteAllText(browser, "#!/bin/sh" & vbLf & "echo ""$0"" >> """ & Opened & """" & vbLf)
+        Process.Start("chmod", "+x """ & browser & """").WaitForExit()
+        Try
+            UI(Sub() Main.CheckForMapLink("zm_web_only"))
+            WaitFor(Function() OpenedLines().Any(Function(l) l.EndsWith("/zm_web_only")))
+        Finally
+            Directory.Delete(Path.Combine(Environment.CurrentDirectory, "http:"), True)
+        End Try
         UI(Sub() Main.CheckForMapLink("zm_nowhere"))
         Settle()
         Assert.Contains("No download link", Dialogs.Last())

@@ -1,8 +1,9 @@
 Module CaptureTools
 
     Public Sub CaptureScreenToFile(ByVal context As Form, ByVal filename As String)
-        Dim img As Bitmap = CaptureScreen(context)
-        img.Save(filename)
+        Using img As Bitmap = CaptureScreen(context)
+            img.Save(filename)
+        End Using
     End Sub
 
     ''' <summary>

@@ -279,7 +279,7 @@ Module DatabaseTools
             objCmd.Parameters.AddWithValue("@quests", datiMod.quests)
             objCmd.Parameters.AddWithValue("@visite", datiMod.visite)
             objCmd.Parameters.AddWithValue("@ultima_visita", If(datiMod.ultima_visita, ""))
-            objCmd.Parameters.AddWithValue("@mod_path", If(datiMod.mod_path, ""))
+            objCmd.Parameters.AddWithValue("@mod_path", conversionTools.Convert_TextToDb(If(datiMod.mod_path, "")))
             objCmd.Parameters.AddWithValue("@bonus", datiMod.bonus)
             objCmd.Parameters.AddWithValue("@end_game", datiMod.end_game)
             objCmd.Parameters.AddWithValue("@cassa", datiMod.cassa)
@@ -335,7 +335,7 @@ Module DatabaseTools
             Sql = "UPDATE mods SET immagine=@immagine  WHERE nome=@nome"
             Dim objCmd As New OleDbCommand(sql, cn)
             objCmd.Parameters.AddWithValue("@immagine", If(conversionTools.Convert_TextToDb(image), ""))
-            objCmd.Parameters.AddWithValue("@nome", If(nome, ""))
+            objCmd.Parameters.AddWithValue("@nome", conversionTools.Convert_TextToDb(If(nome, "")))
             cn.Open()
             objCmd.ExecuteNonQuery()
             cn.Close()
@@ -396,7 +396,7 @@ Module DatabaseTools
             Sql = "UPDATE mods SET linkhttp = IIF(linkhttp <> '', linkhttp, @linkhttp) WHERE nome=@nome"
             Dim objCmd As New OleDbCommand(sql, cn)
             objCmd.Parameters.AddWithValue("@linkhttp", If(conversionTools.Convert_TextToDb(link), ""))
-            objCmd.Parameters.AddWithValue("@nome", If(nome, ""))
+            objCmd.Parameters.AddWithValue("@nome", conversionTools.Convert_TextToDb(If(nome, "")))
             cn.Open()
             objCmd.ExecuteNonQuery()
             cn.Close()

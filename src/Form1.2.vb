@@ -17,7 +17,12 @@ Partial Public Class Form1
         If IsScanning Then Exit Function
         IsScanning = True
 
-        Dim totFolders As Integer = My.Computer.FileSystem.GetDirectories(TextBox_MapsArchivie_Folder.Text).Count + My.Computer.FileSystem.GetDirectories(TextBox_CodMods_Folder.Text).Count
+        Dim totFolders As Integer = 0
+        Try
+            totFolders = My.Computer.FileSystem.GetDirectories(TextBox_MapsArchivie_Folder.Text).Count + My.Computer.FileSystem.GetDirectories(TextBox_CodMods_Folder.Text).Count
+        Catch ex As Exception
+            LogWriter.WriteDebug("_PopulateListBoxes(), ERROR: " & ex.Message)
+        End Try
         AlertForm.setTitle(My.Resources.strings.ArchivingMods)
         AlertForm.setMaxValue(totFolders)
         AlertForm.enableCancelButton(False)
@@ -87,7 +92,12 @@ Partial Public Class Form1
                 If AlertForm.isCancelOperation() Then Exit For
                 AlertForm.incrementValue(1)
                 AlertForm.setInfoMessage(ListBox_CodModsFolders.SelectedItems(i).ToString())
-                My.Computer.FileSystem.CopyDirectory(TextBox_CodMods_Folder.Text & ListBox_CodModsFolders.SelectedItems(i).ToString(), TextBox_MapsArchivie_Folder.Text & ListBox_CodModsFolders.SelectedItems(i).ToString(), True)
+                Try
+                    My.Computer.FileSystem.CopyDirectory(TextBox_CodMods_Folder.Text & ListBox_CodModsFolders.SelectedItems(i).ToString(), TextBox_MapsArchivie_Folder.Text & ListBox_CodModsFolders.SelectedItems(i).ToString(), True)
+                Catch ex As Exception
+                    LogWriter.WriteDebug("CopyDirectory(), ERROR: " & ex.Message)
+                    MsgBox(ex.Message)
+                End Try
             Next
 
             PopulateListBoxes()
@@ -108,7 +118,12 @@ Partial Public Class Form1
                 If AlertForm.isCancelOperation() Then Exit For
                 AlertForm.incrementValue(1)
                 AlertForm.setInfoMessage(ListBox_MapsArchivieFolders.SelectedItems(i).ToString())
-                My.Computer.FileSystem.CopyDirectory(TextBox_MapsArchivie_Folder.Text & ListBox_MapsArchivieFolders.SelectedItems(i).ToString(), TextBox_CodMods_Folder.Text & ListBox_MapsArchivieFolders.SelectedItems(i).ToString(), True)
+                Try
+                    My.Computer.FileSystem.CopyDirectory(TextBox_MapsArchivie_Folder.Text & ListBox_MapsArchivieFolders.SelectedItems(i).ToString(), TextBox_CodMods_Folder.Text & ListBox_MapsArchivieFolders.SelectedItems(i).ToString(), True)
+                Catch ex As Exception
+                    LogWriter.WriteDebug("CopyDirectory(), ERROR: " & ex.Message)
+                    MsgBox(ex.Message)
+                End Try
             Next
 
             PopulateListBoxes()

@@ -417,6 +417,7 @@ Partial Public Class FormModList
         PopulateListBoxFromDb(False)
 
         maxRow = Me.DataGridView_Maps.Rows.Count()
+        If maxRow = 0 Then Exit Sub
 
         min = 0
 

@@ -498,12 +498,16 @@ Partial Public Class FormModList
         DataGridView_Maps.Columns.Item("title").Visible = Not CheckBox_ShowMapName.Checked
     End Sub
 
+    Private Sub DataGridView_Maps_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView_Maps.KeyDown
+        If e.KeyCode = Keys.Enter Then EnterRowIndex = DataGridView_Maps.SelectedRows(0).Index
+    End Sub
+
     Private Sub DataGridView_Maps_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DataGridView_Maps.KeyPress
         If e.KeyChar = ControlChars.Cr Then
-            ' The grid handles Enter on key down and moves the selection one row down before
-            ' KeyPress fires, so the row above is the one chosen.
-            Dim rowIndex = DataGridView_Maps.SelectedRows(0).Index
-            DataGridView_Maps_SelectRowIndex(rowIndex - 1)
+            ' The grid handles Enter on key down and moves the selection one row down (but not
+            ' from the last row) before KeyPress fires, so the row kept on key down is the one
+            ' chosen.
+            DataGridView_Maps_SelectRowIndex(EnterRowIndex)
             e.Handled = True
             RunSelectedMod()
         Else

@@ -104,8 +104,9 @@ Partial Public Class FormModList
                     Call Db_UpdateDatiModPathAndImage(modData.id, Form1.GetCodModsFolder(), modData.immagine)
                 End If
 
-                ' Unlike the archive loop, this row is built from the default data plus path and
-                ' image, not from a fresh database read.
+                ' As in the archive loop, the row shows the stored title, visits and last visit.
+                modData = Db_GetDatiMod(fileName)
+
                 ModsArray.Add(modData)
                 DataGridView_Maps_AddRow(modData.nome, modData.titolo, modData.visite, modData.ultima_visita)
             End If

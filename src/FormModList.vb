@@ -31,10 +31,12 @@ Partial Public Class FormModList
     Dim Exec_Routine As Integer = 0
     Dim ModsArray As New ArrayList
     Dim CurrentMod As New Statics.Dati_mods
+    ''' <summary>The selected row when Enter went down in the grid.</summary>
+    Dim EnterRowIndex As Integer
 
     Public Const NAME_SEPARATOR As String = "  ->"
 
-    Public Const MOD_ALT As Integer = 2
+    Public Const MOD_ALT As Integer = 1
     Public Const MOD_CONTROL As Integer = 2
     ''' <summary>
     ''' Passed to SetStatusLabel for the default text: written at level 0 without lowering StatusPriority.

@@ -57,9 +57,10 @@ Public Module RichTextBoxExtensions
         Dim MaxSelect As Integer
         Dim startPos As Integer
 
-        ' Position must lie within 0 to Text.Length - 1, or Chars throws.
-        If IsDelimiter(rtb, Position) OrElse Char.IsPunctuation(rtb.Text.Chars(Position)) Then
-            If Char.IsPunctuation(rtb.Text.Chars(rtb.SelectionStart)) Then
+        ' Position must lie within 0 to Text.Length; at Text.Length (the caret at the end) the word
+        ' before it is selected.
+        If Position < rtb.TextLength AndAlso (IsDelimiter(rtb, Position) OrElse Char.IsPunctuation(rtb.Text.Chars(Position))) Then
+            If Char.IsPunctuation(rtb.Text.Chars(Position)) Then
                 startPos = Position
             Else
                 startPos = FindWordBreak(rtb, WordBreakOptions.WB_MOVEWORDLEFT, Position)

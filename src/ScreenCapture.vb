@@ -33,6 +33,7 @@ Namespace ScreenShot
             Dim screen As Bitmap = CaptureTools.CaptureScreen(FormModList)
             Dim area As Rectangle = Rectangle.Intersect(Rectangle.FromLTRB(r.Left, r.Top, r.Right, r.Bottom), New Rectangle(Point.Empty, screen.Size))
             Save(screen.Clone(area, screen.PixelFormat), filename, format)
+            screen.Dispose()
         End Sub
 
         ''' <summary>Saved through a file stream, which takes the "\" paths of the program everywhere.</summary>
@@ -40,6 +41,7 @@ Namespace ScreenShot
             Using file As New IO.FileStream(filename, IO.FileMode.Create)
                 picture.Save(file, format)
             End Using
+            picture.Dispose()
         End Sub
 
     End Class

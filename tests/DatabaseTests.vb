@@ -31,6 +31,12 @@ Public Class DatabaseTests
         Assert.Equal(m.id, again.id)
         Assert.Equal(3, again.difficolta)
         Assert.Equal("http://maps.example/it's", again.link)
+        ' a picture and a link reach a map with an apostrophe in its name
+        Store("db_it's")
+        UI(Sub() DatabaseTools.Db_UpdateDatiModImage("db_it's", "db_it's.jpg"))
+        UI(Sub() DatabaseTools.Db_UpdateDatiModLinkByName("db_it's", "http://maps.example/its"))
+        Assert.Equal("db_it's.jpg", UI(Function() DatabaseTools.Db_GetDatiMod("db_it's")).immagine)
+        Assert.Equal("http://maps.example/its", UI(Function() DatabaseTools.Db_GetDatiMod("db_it's")).link)
     End Sub
 
     <Fact>

@@ -107,6 +107,14 @@ Public Class MainWindowTests
         Assert.DoesNotContain("not_a_mod", archive)
         Assert.Equal("Tot: " & archive.Length, UI(Function() Main.Label_Num_Archivied_Mods.Text))
         Assert.Contains("mods_any", Items(Main.ListBox_CodModsFolders))
+        ' a missing archive folder lists nothing, and the next refresh runs again
+        Dim archiveFolder As String = UI(Function() Main.TextBox_MapsArchivie_Folder.Text)
+        UI(Sub() Main.TextBox_MapsArchivie_Folder.Text = archiveFolder & "missing\")
+        Refresh()
+        Assert.Equal("Tot: 0", UI(Function() Main.Label_Num_Archivied_Mods.Text))
+        UI(Sub() Main.TextBox_MapsArchivie_Folder.Text = archiveFolder)
+        Refresh()
+        Assert.Contains("zm_refresh", Items(Main.ListBox_MapsArchivieFolders))
 
         MakeMod(ModsDir(), "zm_menu_refresh")
         UI(Sub() Main.ScansionaCartelleEAggiornaListeToolStripMenuItem.PerformClick())
@@ -135,6 +143,16 @@ Public Class MainWindowTests
         WaitFor(Function() MyProject.Forms.AlertForm.isVisible)
         Settle()
         Assert.True(Directory.Exists(Path.Combine(Local(ModsDir()), "zm_copy2")))
+        ' a mod gone from the disk is reported, and the next one is still copied
+        MakeMod(ArchiveDir(), "zm_copy_gone")
+        MakeMod(ArchiveDir(), "zm_copy_next")
+        Refresh()
+        Directory.Delete(Path.Combine(Local(ArchiveDir()), "zm_copy_gone"), True)
+        SelectOnly(Main.ListBox_MapsArchivieFolders, "zm_copy_gone", "zm_copy_next")
+        UI(Sub() Main.Button_Install_All_Mod.PerformClick())
+        Settle()
+        Assert.Contains(Dialogs, Function(d) d.Contains("zm_copy_gone"))
+        Assert.True(Directory.Exists(Path.Combine(Local(ModsDir()), "zm_copy_next")))
 
         MakeMod(ModsDir(), "zm_back2")
         MakeMod(ModsDir(), "zm_back3")

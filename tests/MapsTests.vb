@@ -62,8 +62,11 @@ Public Class MapsTests
         Dim id As Integer = UI(Function() DatabaseTools.Db_CheckIfModExists("zm_scan"))
         Assert.True(id > 0)
         Assert.Equal("zm_scan_installed.jpg", UI(Function() DatabaseTools.Db_GetDatiMod("zm_scan_installed")).immagine)
+        ' a map of the mods folder shows its stored visits
+        UI(Sub() DatabaseTools.Db_SetDatiModVisiteIncrement("zm_scan_installed"))
         UI(Sub() m.Button_Refresh_List.PerformClick())
         Settle()
+        Assert.Equal("1", UI(Function() CStr(m.DataGridView_Maps.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("map").Value) = "zm_scan_installed").Cells("visits").Value)))
         Assert.Equal(id, UI(Function() DatabaseTools.Db_CheckIfModExists("zm_scan")))
         Assert.Equal(1, Rows(m).Count(Function(r) r = "zm_scan"))
 
@@ -269,10 +272,27 @@ Public Class MapsTests
            End Sub)
         Assert.Contains("fs_game ""mods/zm_rand2""", File.ReadAllText(Docs & "cod.bat"))
         Settle()
+        ' Enter on the last row, where the grid does not move, runs that row
+        Dim last As String = Rows(m).Last()
+        Pick(m, last)
+        Answer(DialogResult.OK)
+        UI(Sub()
+               Hidden(m.DataGridView_Maps, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+               Hidden(m.DataGridView_Maps, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+           End Sub)
+        Assert.Contains("fs_game ""mods/" & last & """", File.ReadAllText(Docs & "cod.bat"))
+        Settle()
         Pick(m, "zm_rand1")
         Answer(DialogResult.OK)
         UI(Sub() m.RunSelectedMapToolStripMenuItem.PerformClick())
         Assert.Contains("fs_game ""mods/zm_rand1""", File.ReadAllText(Docs & "cod.bat"))
+        Settle()
+
+        ' with no map listed, Random picks nothing
+        UI(Sub() DatabaseTools.Db_SetDatiModPathToNull())
+        UI(Sub() m.Button_Random_Map.PerformClick())
+        Assert.Empty(Rows(m))
+        UI(Sub() m.Button_Refresh_List.PerformClick())
         Settle()
     End Sub
 

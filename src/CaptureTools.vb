@@ -19,6 +19,8 @@ Module CaptureTools
         Dim bmp As Bitmap = New Bitmap(dimensions.Width, dimensions.Height, s)
         Dim memoryImage As Graphics = Graphics.FromImage(bmp)
         memoryImage.CopyFromScreen(0, 0, 0, 0, dimensions)
+        memoryImage.Dispose()
+        s.Dispose()
         Return bmp
     End Function
 

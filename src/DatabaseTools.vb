@@ -16,6 +16,7 @@ Module DatabaseTools
     Private Sub ConnectToDatabase()
         Dim cn As New OleDb.OleDbConnection
         cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & docPath(PATH_DATABASE) & ";")
+        myMDBConnection = cn
         myMDBConnection.Open()
     End Sub
 

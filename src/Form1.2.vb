@@ -137,7 +137,7 @@ Partial Public Class Form1
             If My.Computer.Network.IsAvailable = False Then
 
             Else
-                Dim url = "https://www.modlauncher.example/Apps/CoDWaWModLauncher/chat/chat.asp?u=" & user & "&c=" & channel & "&m=" & message
+                Dim url = "https://www.modlauncher.example/Apps/CoDWaWModLauncher/chat/chat.asp?u=" & System.Net.WebUtility.UrlEncode(user) & "&c=" & System.Net.WebUtility.UrlEncode(channel) & "&m=" & System.Net.WebUtility.UrlEncode(message)
 
                 Dim client As New System.Net.WebClient
                 Dim reader As StreamReader = New StreamReader(client.OpenRead(url))

@@ -25,6 +25,7 @@ Public Class FormImage
 
             Return True
         Catch ex As Exception
+            loading = False
             Return False
         End Try
     End Function

@@ -639,13 +639,13 @@ Partial Public Class FormModList
     End Sub
 
     Private Sub loadScreenshotToPictureBox(img As String)
-        Dim fs As New System.IO.FileStream(img, IO.FileMode.Open, IO.FileAccess.Read)
-        'clear previous image in picturebox
-        Me.PictureBox_MapImage.Image = Nothing
-        'load image from filestream
-        Me.PictureBox_MapImage.Image = System.Drawing.Image.FromStream(fs)
-        'close filestream so that image file is not locked
-        fs.Close()
+        'the filestream is closed also when the image can't be read, so that image file is not locked
+        Using fs As New System.IO.FileStream(img, IO.FileMode.Open, IO.FileAccess.Read)
+            'clear previous image in picturebox
+            Me.PictureBox_MapImage.Image = Nothing
+            'load image from filestream
+            Me.PictureBox_MapImage.Image = System.Drawing.Image.FromStream(fs)
+        End Using
     End Sub
 
     Private Function SetModPictureBox() As Boolean

@@ -42,8 +42,8 @@ Public Class FormNotepad
                 End Using
             End If
 
-        Catch
-
+        Catch ex As Exception
+            SetMessage(ex.Message)
         End Try
     End Sub
 

@@ -285,6 +285,7 @@ Module SharedFunctions
             fileList.Add(file)
             file = ResponseStream.ReadLine()
         End While
+        ResponseStream.Close()
         Return fileList.ToArray()
     End Function
 
@@ -370,7 +371,7 @@ Module SharedFunctions
         End If
         ' The header leaves the table open. Rows from html_getMapListRow go next, then
         ' html_getMapListFooter closes the table and the page.
-        output = output & "<h3>" & title & " (" & numberOfMaps & ")</h3>" & vbCrLf & "<table>" & "<table><tr><th>n°</th><th>&nbsp;</th><th>" & My.Resources.Strings.Html_MapName & "</th><th>" & My.Resources.Strings.Html_MapDownloadLink & "</th></tr>"
+        output = output & "<h3>" & title & " (" & numberOfMaps & ")</h3>" & vbCrLf & "<table><tr><th>n°</th><th>&nbsp;</th><th>" & My.Resources.Strings.Html_MapName & "</th><th>" & My.Resources.Strings.Html_MapDownloadLink & "</th></tr>"
         Return output
     End Function
 

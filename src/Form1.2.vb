@@ -456,10 +456,10 @@ Partial Public Class Form1
             If st > 0 Then
                 link = res.Substring(st - 1)
                 st = InStr(1, link, vbCr, vbBinaryCompare)
-                If st > 0 Then link = link.Substring(0, st)
+                If st > 0 Then link = link.Substring(0, st - 1)
 
                 st = InStr(1, link, "|", vbTextCompare)
-                If st > 0 Then link = link.Substring(st, link.Length - (st + 1))
+                If st > 0 Then link = link.Substring(st)
             End If
 
 
@@ -504,6 +504,7 @@ Partial Public Class Form1
                 line = reader.ReadLine()
             End While
             reader.Close()
+            response.Close()
 
             If Not My.Computer.FileSystem.DirectoryExists(targetFolder) Then My.Computer.FileSystem.CreateDirectory(targetFolder)
 

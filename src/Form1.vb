@@ -643,7 +643,7 @@ batch:
             ' GetValue returns the given default when the key exists without InstallPath. When the
             ' key itself is missing it returns Nothing, ToString throws, and the Catch value is
             ' used.
-            val = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Activision\Call of Duty WAW", "InstallPath", "C:\Program Files\Activision\Call of Duty World At War").ToString()
+            val = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Activision\Call of Duty WAW", "InstallPath", "C:\Program Files\Activision\Call of Duty World At War\").ToString()
         Catch ex As Exception
             val = "C:\Program Files\Activision\Call of Duty World at War\"
         End Try

@@ -192,7 +192,7 @@ Public Class FormChat
                     Dim num2 As Integer = InStr(selectedLine.Substring(0, selectedLine.Length), "]", CompareMethod.Binary)
 
                     Dim text As String = selectedLine.Substring(num, num2 - num - 1)
-                    text.TrimEnd()
+                    text = text.TrimEnd()
 
                     ' Rejects "." and ".." and invalid file name characters, since the text is
                     ' appended straight onto folder paths.

@@ -13,7 +13,7 @@ Module SharedFunctions
         If IO.File.Exists("version.txt") Then
             Try
                 Dim readtxt As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader("version.txt")
-                ret = readtxt.ReadLine()
+                ret = If(readtxt.ReadLine(), ret)
                 readtxt.Close()
             Catch ex As Exception
                 LogWriter.WriteDebug("ReadAppVersion(), ERROR: " & ex.Message)

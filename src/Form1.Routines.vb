@@ -175,20 +175,20 @@ Partial Public Class Form1
         Timer_Exec_Routine.Enabled = False
 
         Select Case Exec_Routine
-            Case 1
+            Case Exec_PopulateListBoxes
                 Await _PopulateListBoxes()
-            Case 2
-            Case 3
+            Case Exec_CopyMod
+            Case Exec_CheckForUpdates
                 Await _CheckForUpdates()
-            Case 4
+            Case Exec_SendChatMessage
                 Await HttpSendChatMessage(ChatUser, ChatChannel, CurrentMessage)
-            Case 5
+            Case Exec_downloadMod
                 Await _DownloadMod(modToDownload, True)
-            Case 6
+            Case Exec_CheckForMotd
                 Await _CheckForMotd()
-            Case 7
+            Case Exec_CheckForMapLink
                 Await _CheckForMapLink(Exec_Param_01)
-            Case 8
+            Case Exec_DownloadMapLink
                 Await _DownloadMapLink()
         End Select
 

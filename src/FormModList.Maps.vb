@@ -232,9 +232,9 @@ Partial Public Class FormModList
 
 
     Private Sub PopulateListBoxes()
-        ' This does not reload the list itself. It only sets Exec_Routine to 1 and starts
-        ' Timer_Exec_Routine, so nothing is reloaded before this returns.
-        Exec_Routine = 1
+        ' This does not reload the list itself. It only sets Exec_Routine to Exec_PopulateListBoxes
+        ' and starts Timer_Exec_Routine, so nothing is reloaded before this returns.
+        Exec_Routine = Exec_PopulateListBoxes
         Me.Timer_Exec_Routine.Enabled = True
         Me.Timer_Exec_Routine.Start()
     End Sub

@@ -138,12 +138,12 @@ Partial Public Class FormModList
     End Sub
 
     ''' <summary>
-    ''' After OK this only sets Exec_Routine to 2 and starts Timer_Exec_Routine; nothing is
-    ''' downloaded here. Cancel leaves both unchanged.
+    ''' After OK this only sets Exec_Routine to Exec_GetAllImagesFromWeb and starts
+    ''' Timer_Exec_Routine; nothing is downloaded here. Cancel leaves both unchanged.
     ''' </summary>
     Public Sub GetAllImagesFromWeb()
         If (MsgBox(My.Resources.Strings.DownloadAllMapsImages, MsgBoxStyle.OkCancel, My.Resources.Strings.DownloadAllMapsImages_title) = MsgBoxResult.Ok) Then
-            Exec_Routine = 2
+            Exec_Routine = Exec_GetAllImagesFromWeb
             Timer_Exec_Routine.Enabled = True
             Timer_Exec_Routine.Start()
         End If

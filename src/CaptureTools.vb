@@ -11,16 +11,16 @@ Module CaptureTools
     ''' left out. The bitmap takes its resolution from the form's graphics.
     ''' </summary>
     Public Function CaptureScreen(ByVal context As Form) As Bitmap
-        Dim s As Graphics = context.CreateGraphics()
+        Dim formGraphics As Graphics = context.CreateGraphics()
         Dim dimensions As Size
         With Screen.PrimaryScreen.Bounds
             dimensions = New Size(.Width, Screen.PrimaryScreen.Bounds.Height)
         End With
-        Dim bmp As Bitmap = New Bitmap(dimensions.Width, dimensions.Height, s)
-        Dim memoryImage As Graphics = Graphics.FromImage(bmp)
-        memoryImage.CopyFromScreen(0, 0, 0, 0, dimensions)
-        memoryImage.Dispose()
-        s.Dispose()
+        Dim bmp As Bitmap = New Bitmap(dimensions.Width, dimensions.Height, formGraphics)
+        Dim bmpGraphics As Graphics = Graphics.FromImage(bmp)
+        bmpGraphics.CopyFromScreen(0, 0, 0, 0, dimensions)
+        bmpGraphics.Dispose()
+        formGraphics.Dispose()
         Return bmp
     End Function
 

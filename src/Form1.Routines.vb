@@ -171,7 +171,7 @@ Partial Public Class Form1
         Await InstallAllMods()
     End Sub
 
-    Private Async Sub TimerExecFunctions_Tick(sender As Object, e As EventArgs) Handles Timer_Exec_Routine.Tick
+    Private Async Sub Timer_Exec_Routine_Tick(sender As Object, e As EventArgs) Handles Timer_Exec_Routine.Tick
         Timer_Exec_Routine.Enabled = False
 
         Select Case Exec_Routine
@@ -350,18 +350,18 @@ Partial Public Class Form1
                 Exit Function
             End If
 
-            Dim version_url As String = "https://www.modlauncher.example/Apps/CoDWaWModLauncher/msg/motd-" & ResourceTools.GetCultureString(ComboBox_Language.SelectedItem.ToString()) & ".txt"
+            Dim motd_url As String = "https://www.modlauncher.example/Apps/CoDWaWModLauncher/msg/motd-" & ResourceTools.GetCultureString(ComboBox_Language.SelectedItem.ToString()) & ".txt"
             Dim webClient As New System.Net.WebClient()
 
-            Dim reader As StreamReader = New StreamReader(webClient.OpenRead(version_url))
-            Dim version As String = reader.ReadToEnd()
+            Dim reader As StreamReader = New StreamReader(webClient.OpenRead(motd_url))
+            Dim motd As String = reader.ReadToEnd()
             reader.Close()
 
             Cursor = Cursors.Arrow
             SetStatusLabel(My.Resources.strings.Form1_DefaultStatusText, -1)
 
 
-            ShowMotd(version)
+            ShowMotd(motd)
 
         Catch ex As Exception
             LogWriter.WriteDebug("_CheckForModt(), ERROR: " & ex.Message)

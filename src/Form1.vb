@@ -684,19 +684,19 @@ batch:
     Private Function getCodModFolder() As String
         Dim appdata As String = System.Environment.GetEnvironmentVariable("appdata")
         Dim os As String = System.Environment.OSVersion.ToString
-        Dim twdF As String
+        Dim gameDataFolder As String
         If InStr(os, "Windows XP") > 0 Then
-            twdF = Mid(appdata, 1, InStr(appdata, "Roaming") - 1) & "Local Settings\Application Data\Activision\CoDWaW"
+            gameDataFolder = Mid(appdata, 1, InStr(appdata, "Roaming") - 1) & "Local Settings\Application Data\Activision\CoDWaW"
         End If
-        twdF = Mid(appdata, 1, InStr(appdata, "Roaming") - 1) & "Local\Activision\CoDWaW"
+        gameDataFolder = Mid(appdata, 1, InStr(appdata, "Roaming") - 1) & "Local\Activision\CoDWaW"
         'verify path folder is complete with specific mod Folder
         'create folder if not exist
-        If My.Computer.FileSystem.DirectoryExists(twdF & "\mods") = False Then
-            My.Computer.FileSystem.CreateDirectory(twdF & "\mods")
+        If My.Computer.FileSystem.DirectoryExists(gameDataFolder & "\mods") = False Then
+            My.Computer.FileSystem.CreateDirectory(gameDataFolder & "\mods")
         End If
         ' The trailing backslash lets callers append a mod name directly.
-        twdF = twdF & "\mods\"
-        Return twdF
+        gameDataFolder = gameDataFolder & "\mods\"
+        Return gameDataFolder
     End Function
     ' gestisce i path
     Private Sub OpenMapsArchivieFolder()

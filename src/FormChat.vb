@@ -44,8 +44,6 @@ Public Class FormChat
 
             Dim stringSeparators() As String = {Form1.NewLine}
             Dim lineList As String() = text.Split(stringSeparators, StringSplitOptions.None)
-            Dim lineNumeber As Integer = 0
-
             For Each line As String In lineList
                 Dim idx As Integer = line.IndexOf("["c)
                 ' "]" is searched only after the first "[", so a "]" earlier in the line is ignored.
@@ -72,7 +70,6 @@ Public Class FormChat
                         End If
                         RichTextBox_Chat.AppendText(chatLine)
                     End If
-                    lineNumeber += 1
                 End If
             Next
 
@@ -88,11 +85,11 @@ Public Class FormChat
     Private Async Sub Timer_refresh_Tick(sender As Object, e As EventArgs) Handles Timer_refresh.Tick
 
         ' Seconds since 1970 by local clock, rounded into an Integer.
-        Dim h As Integer = (DateTime.Now - New DateTime(1970, 1, 1)).TotalSeconds
+        Dim seconds As Integer = (DateTime.Now - New DateTime(1970, 1, 1)).TotalSeconds
 
         ' The first tick records the time the chat was opened.
         If firstTime Then
-            lastMessageTime = h
+            lastMessageTime = seconds
             firstTime = False
         End If
 
@@ -129,10 +126,10 @@ Public Class FormChat
 
         ' Val reads leading digits and gives 0 for empty text; the clamp keeps 0 to 999, so ""
         ' becomes "0".
-        Dim num As Double = Val(TextBox_channel.Text)
-        num = Math.Truncate(Math.Max(0, Math.Min(999, num)))
+        Dim channel As Double = Val(TextBox_channel.Text)
+        channel = Math.Truncate(Math.Max(0, Math.Min(999, channel)))
 
-        TextBox_channel.Text = num
+        TextBox_channel.Text = channel
 
     End Sub
 
@@ -166,7 +163,7 @@ Public Class FormChat
         ' GetFirstCharIndexFromLine returns -1 when there is no next line, so the span turns
         ' negative and the check below exits.
         Dim selectedLineEnd As Integer = RichTextBox_Chat.GetFirstCharIndexFromLine(iLine + 1) - 1
-        Dim seleczedChar As Integer = RichTextBox_Chat.SelectionStart - selectedLineStart
+        Dim selectedChar As Integer = RichTextBox_Chat.SelectionStart - selectedLineStart
 
         If (selectedLineEnd - selectedLineStart) <= 0 Then
             Return
@@ -174,43 +171,44 @@ Public Class FormChat
 
         Dim selectedLine As String = RichTextBox_Chat.Text.Substring(selectedLineStart, selectedLineEnd - selectedLineStart)
 
-        Dim lenght As Integer = selectedLine.Length - seleczedChar
+        Dim length As Integer = selectedLine.Length - selectedChar
 
-        If lenght <= 0 Then
+        If length <= 0 Then
             Return
         End If
 
         ' A click counts as on a name only when no "[" follows the cursor, a "]" follows it and a
         ' "[" precedes it.
-        If InStr(selectedLine.Substring(seleczedChar, selectedLine.Length - seleczedChar), "[", CompareMethod.Binary) <= 0 Then
+        If InStr(selectedLine.Substring(selectedChar, selectedLine.Length - selectedChar), "[", CompareMethod.Binary) <= 0 Then
 
-            If InStr(selectedLine.Substring(seleczedChar, selectedLine.Length - seleczedChar), "]", CompareMethod.Binary) > 0 Then
-                If InStr(selectedLine.Substring(0, seleczedChar), "[", CompareMethod.Binary) > 0 Then
-                    ' InStr is 1-based, so num already points just past "[" as a 0-based index;
-                    ' for "[abc]" num is 1, num2 is 5, and the Substring below gives "abc".
-                    Dim num As Integer = InStr(selectedLine.Substring(0, selectedLine.Length), "[", CompareMethod.Binary)
-                    Dim num2 As Integer = InStr(selectedLine.Substring(0, selectedLine.Length), "]", CompareMethod.Binary)
+            If InStr(selectedLine.Substring(selectedChar, selectedLine.Length - selectedChar), "]", CompareMethod.Binary) > 0 Then
+                If InStr(selectedLine.Substring(0, selectedChar), "[", CompareMethod.Binary) > 0 Then
+                    ' InStr is 1-based, so nameStart already points just past "[" as a 0-based
+                    ' index; for "[abc]" nameStart is 1, nameEnd is 5, and the Substring below
+                    ' gives "abc".
+                    Dim nameStart As Integer = InStr(selectedLine.Substring(0, selectedLine.Length), "[", CompareMethod.Binary)
+                    Dim nameEnd As Integer = InStr(selectedLine.Substring(0, selectedLine.Length), "]", CompareMethod.Binary)
 
-                    Dim text As String = selectedLine.Substring(num, num2 - num - 1)
-                    text = text.TrimEnd()
+                    Dim mapName As String = selectedLine.Substring(nameStart, nameEnd - nameStart - 1)
+                    mapName = mapName.TrimEnd()
 
                     ' Rejects "." and ".." and invalid file name characters, since the text is
                     ' appended straight onto folder paths.
-                    If Not IsFolderName(text) Then
+                    If Not IsFolderName(mapName) Then
                         Return
                     End If
 
                     ' The folder text is joined without a separator, so it must end in one. The
                     ' maps archive is checked before the mods folder and wins when both hold the
                     ' name.
-                    If My.Computer.FileSystem.DirectoryExists(Form1.TextBox_MapsArchivie_Folder.Text & text) Then
-                        Form1.StartCodMod(text, True)
+                    If My.Computer.FileSystem.DirectoryExists(Form1.TextBox_MapsArchivie_Folder.Text & mapName) Then
+                        Form1.StartCodMod(mapName, True)
                     Else
-                        If My.Computer.FileSystem.DirectoryExists(Form1.TextBox_CodMods_Folder.Text & text) Then
-                            Form1.StartCodMod(text, False)
+                        If My.Computer.FileSystem.DirectoryExists(Form1.TextBox_CodMods_Folder.Text & mapName) Then
+                            Form1.StartCodMod(mapName, False)
                         Else
-                            Form1.CheckForMapLink(text)
-                            FormFtpLogin.setModName(text)
+                            Form1.CheckForMapLink(mapName)
+                            FormFtpLogin.setModName(mapName)
                             FormFtpLogin.ShowMe()
                         End If
                     End If

@@ -28,11 +28,11 @@ Public Class FormFtpLogin
         Me.Hide()
     End Sub
 
-    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBoxUser.TextChanged
+    Private Sub TextBoxUser_TextChanged(sender As Object, e As EventArgs) Handles TextBoxUser.TextChanged
 
     End Sub
 
-    Private Sub Label3_Click(sender As Object, e As EventArgs) Handles LabelUser.Click
+    Private Sub LabelUser_Click(sender As Object, e As EventArgs) Handles LabelUser.Click
 
     End Sub
 

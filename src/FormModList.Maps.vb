@@ -444,7 +444,7 @@ Partial Public Class FormModList
         Me.DataGridView_Maps.CurrentCell = Me.DataGridView_Maps.Rows(index).Cells(2)
     End Sub
 
-    Private Sub Button_Refresh_Click(sender As Object, e As EventArgs) Handles Button_Refresh_List.Click
+    Private Sub Button_Refresh_List_Click(sender As Object, e As EventArgs) Handles Button_Refresh_List.Click
         PopulateListBoxes()
     End Sub
 
@@ -696,7 +696,7 @@ Partial Public Class FormModList
         End If
     End Sub
 
-    Private Sub Label_License_Click(sender As Object, e As EventArgs) Handles Label_Remove_Image.Click
+    Private Sub Label_Remove_Image_Click(sender As Object, e As EventArgs) Handles Label_Remove_Image.Click
         RemoveModImage()
     End Sub
 

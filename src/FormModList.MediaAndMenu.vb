@@ -36,7 +36,7 @@ Partial Public Class FormModList
         Dim ris As String
         Dim r As Integer
 
-        Dim outFile As Statics.Dati_mods
+        Dim modData As Statics.Dati_mods
 
         ris = "<iframe name=""top"" id=""top"" width=""99%"" height=""240px"" frameborder=""0"" scrolling=""no"" src=""" & html_sendpl_file & """></iframe>"
         mapstr = html_getMapListHeader(My.Resources.Strings.Html_MapsList_title, ris, ModsArray.Count)
@@ -46,18 +46,18 @@ Partial Public Class FormModList
         My.Computer.FileSystem.WriteAllText(txt_file & ".html", mapstr & vbNewLine, False)
 
         For r = 0 To ModsArray.Count - 1
-            outFile = ModsArray.Item(r)
+            modData = ModsArray.Item(r)
             ' Rows are numbered from 1, so r = 0 gives "1".
             Dim mapIndex As String = r + 1
             ' The folder text is joined directly to the name, so it has to end with a path
             ' separator.
-            mapstr = html_getMapListRow(mapIndex.ToString, outFile.nome, outFile.link, Form1.TextBox_MapsArchivie_Folder.Text & outFile.nome & ".jpg")
+            mapstr = html_getMapListRow(mapIndex.ToString, modData.nome, modData.link, Form1.TextBox_MapsArchivie_Folder.Text & modData.nome & ".jpg")
 
             ' A map without a link gives just its name; e.g. "mymap" with link "x" gives
             ' "mymap|x".
-            maps = outFile.nome
-            If outFile.link <> "" Then
-                maps &= "|" & outFile.link
+            maps = modData.nome
+            If modData.link <> "" Then
+                maps &= "|" & modData.link
             End If
             maps &= vbNewLine
             fileDati &= maps

@@ -302,9 +302,9 @@ Module SharedFunctions
                 Return Nothing
             End If
             Dim client As New WebClient
-            Dim streamPaper As New StreamReader(client.OpenRead(address))
-            Dim output As String = streamPaper.ReadToEnd()
-            streamPaper.Close()
+            Dim reader As New StreamReader(client.OpenRead(address))
+            Dim output As String = reader.ReadToEnd()
+            reader.Close()
             Form1.Cursor = Cursors.Arrow
             Form1.SetStatusLabel(My.Resources.Strings.Form1_DefaultStatusText, -1)
             Return output

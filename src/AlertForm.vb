@@ -84,8 +84,7 @@ Public Class AlertForm
     End Sub
 
     Public Function isCancelOperation() As Boolean
-        Dim result As Boolean = CancelOperation
-        Return result
+        Return CancelOperation
     End Function
 
     Private Sub buttonCancel_Click(sender As Object, e As EventArgs) Handles buttonCancel.Click

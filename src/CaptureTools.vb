@@ -14,7 +14,7 @@ Module CaptureTools
         Dim formGraphics As Graphics = context.CreateGraphics()
         Dim dimensions As Size
         With Screen.PrimaryScreen.Bounds
-            dimensions = New Size(.Width, Screen.PrimaryScreen.Bounds.Height)
+            dimensions = New Size(.Width, .Height)
         End With
         Dim bmp As Bitmap = New Bitmap(dimensions.Width, dimensions.Height, formGraphics)
         Dim bmpGraphics As Graphics = Graphics.FromImage(bmp)

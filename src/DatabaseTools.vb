@@ -14,8 +14,7 @@ Module DatabaseTools
 
 
     Private Sub ConnectToDatabase()
-        Dim cn As New OleDb.OleDbConnection
-        cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & docPath(PATH_DATABASE) & ";")
+        Dim cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & docPath(PATH_DATABASE) & ";")
         myMDBConnection = cn
         myMDBConnection.Open()
     End Sub
@@ -103,7 +102,6 @@ Module DatabaseTools
         Try
             Dim cn As New OleDbConnection(Db_connString())
             cn.Open()
-            Dim Cols As String
             Dim colName As String
             Dim Sql As String
             Dim id As Integer = 0
@@ -140,7 +138,6 @@ Module DatabaseTools
         Try
             Dim cn As New OleDbConnection(Db_connString())
             cn.Open()
-            Dim Cols As String
             Dim colName As String
             Dim Sql As String
             Dim myReader As OleDbDataReader

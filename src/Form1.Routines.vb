@@ -394,14 +394,14 @@ Partial Public Class Form1
             Dim outfile As String = SharedFunctions.docPath("map-links.txt")
             Try
 
-                My.Computer.FileSystem.WriteAllText(outfile, res.ToString & vbCrLf, False)
+                My.Computer.FileSystem.WriteAllText(outfile, res & vbCrLf, False)
                 Dim sArray() As String = Strings.Split(res, vbCrLf) 'crea una nuova variable di array
                 Dim fileContents As String = SharedFunctions.html_getMapListHeader(My.Resources.strings.Html_DownloadedMapsList_title, "", sArray.Length)
                 My.Computer.FileSystem.WriteAllText(outfile & ".html", fileContents & vbCrLf, False)
 
                 For myCount As Integer = 0 To (sArray.Length - 1)
                     If sArray(myCount) <> "" Then
-                        Dim testLine As String = CStr(sArray(myCount))
+                        Dim testLine As String = sArray(myCount)
                         Dim MapLink As String = ""
                         Dim MapName As String = ""
                         fileContents = ""
@@ -478,7 +478,7 @@ Partial Public Class Form1
         Dim folder As String = ftpFolder & "/" & modName
         Dim userName As String = ftpUser
         Dim password As String = "FTP_PASSWORD_PREFIX" & ftpPw
-        Dim targetFolder As String = TextBox_MapsArchivie_Folder.Text.ToString() & modName
+        Dim targetFolder As String = TextBox_MapsArchivie_Folder.Text & modName
 
         LogWriter.WriteDebug("GetFtpFile() " & vbCrLf & "folder=" & folder & vbCrLf & "userName=" & userName & vbCrLf & "password=********" & vbCrLf & "targetFolder=" & targetFolder & vbCrLf)
 
@@ -517,10 +517,10 @@ Partial Public Class Form1
                     Await Task.Delay(100)
                     If AlertForm.isCancelOperation() Then Exit For
 
-                    Dim localPath As String = targetFolder & "\" & files(i).ToString()
+                    Dim localPath As String = targetFolder & "\" & files(i)
                     If files(i).Contains(".") Then
-                        Dim remotePath As String = host & folder & "/" & files(i).ToString()
-                        AlertForm.setInfoMessage(My.Resources.strings.DownloadMod_downloadingFile & " " & (i + 1) & "/" & files.Count & ": " & files(i).ToString())
+                        Dim remotePath As String = host & folder & "/" & files(i)
+                        AlertForm.setInfoMessage(My.Resources.strings.DownloadMod_downloadingFile & " " & (i + 1) & "/" & files.Count & ": " & files(i))
                         Await Task.Delay(100)
                         LogWriter.WriteDebug("   downloading file: " & remotePath & vbCrLf & "   ... to: " & localPath)
                         client.DownloadFile(remotePath, localPath)

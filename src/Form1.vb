@@ -112,7 +112,7 @@ Public Class Form1
         ' make sure that doc-path folders exist
         Try
             ' The subfolders are created only together with a missing root folder.
-            If CBool(My.Computer.FileSystem.DirectoryExists(docPath()) = False) Then
+            If My.Computer.FileSystem.DirectoryExists(docPath()) = False Then
                 My.Computer.FileSystem.CreateDirectory(docPath())   ' create if not exist
                 My.Computer.FileSystem.CreateDirectory(docPath("database"))
                 My.Computer.FileSystem.CreateDirectory(docPath("update"))
@@ -327,10 +327,10 @@ batch:
     ''' load.
     ''' </summary>
     Public Sub Save_Settings()
-        Dim st As String = TextBox_CodMods_Folder.Text.ToString & vbNewLine &
-            TextBox_MapsArchivie_Folder.Text.ToString & vbNewLine &
-            TextBox_Cod_Folder.Text.ToString & vbNewLine &
-            TextBox_Cod_Port.Text.ToString & vbNewLine &
+        Dim st As String = TextBox_CodMods_Folder.Text & vbNewLine &
+            TextBox_MapsArchivie_Folder.Text & vbNewLine &
+            TextBox_Cod_Folder.Text & vbNewLine &
+            TextBox_Cod_Port.Text & vbNewLine &
             getFullscreenCode() & vbNewLine &
             ComboBox_Language.SelectedIndex.ToString & vbNewLine &
             AppNewsShown.ToString & vbNewLine &
@@ -712,15 +712,15 @@ batch:
     End Sub
     Public Sub OpenLicenseFile()
         ' show info
-        FormNotepad.DisplayMessageFile("license." & ResourceTools.GetCultureString(ComboBox_Language.SelectedItem.ToString).ToString & ".rtf")
+        FormNotepad.DisplayMessageFile("license." & ResourceTools.GetCultureString(ComboBox_Language.SelectedItem.ToString) & ".rtf")
     End Sub
     Public Sub OpenHelpFile()
         ' show info
-        FormNotepad.DisplayMessageFile("help." & ResourceTools.GetCultureString(ComboBox_Language.SelectedItem.ToString).ToString & ".rtf")
+        FormNotepad.DisplayMessageFile("help." & ResourceTools.GetCultureString(ComboBox_Language.SelectedItem.ToString) & ".rtf")
     End Sub
     Public Sub OpenNewsFile()
         ' show info
-        FormNotepad.DisplayMessageFile("news." & ResourceTools.GetCultureString(ComboBox_Language.SelectedItem.ToString).ToString & ".rtf")
+        FormNotepad.DisplayMessageFile("news." & ResourceTools.GetCultureString(ComboBox_Language.SelectedItem.ToString) & ".rtf")
     End Sub
 
     ' gestiscono i click sui pulsanti
@@ -893,7 +893,6 @@ batch:
     ''' the current one. A negative priority resets the level to 0 and is always shown.
     ''' </summary>
     Public Sub SetStatusLabel(ByVal statusText As String, ByVal priority As Integer) ' the higher the priority, the more important is the message
-        If priority = 0 Then priority = 0
         If priority < 0 Then
             priority = 0
             StatusPriority = 0

@@ -51,7 +51,7 @@ Partial Public Class FormModList
             Dim mapIndex As String = r + 1
             ' The folder text is joined directly to the name, so it has to end with a path
             ' separator.
-            mapstr = html_getMapListRow(mapIndex.ToString, modData.nome, modData.link, Form1.TextBox_MapsArchivie_Folder.Text & modData.nome & ".jpg")
+            mapstr = html_getMapListRow(mapIndex, modData.nome, modData.link, Form1.TextBox_MapsArchivie_Folder.Text & modData.nome & ".jpg")
 
             ' A map without a link gives just its name; e.g. "mymap" with link "x" gives
             ' "mymap|x".
@@ -208,8 +208,6 @@ Partial Public Class FormModList
 
     Private Sub RecMapAudio()
         Dim result As Integer
-        Dim rStr As String
-        Dim alias_Str As String
 
         ' A recording in progress is saved and its recsound alias closed here, because the alias
         ' cannot be opened a second time while open.
@@ -221,15 +219,9 @@ Partial Public Class FormModList
         Button_Play_Audio.Enabled = False
         Button_Stop_Audio.Enabled = True
 
-        alias_Str = "open new Type waveaudio Alias recsound"
-
-        rStr = ""
         ' MCI commands are plain strings; the empty buffer with length 0 asks for no return text.
-        result = mciSendString(alias_Str, rStr, 0, 0)
-
-        rStr = "record recsound"
-        alias_Str = ""
-        result = mciSendString(rStr, alias_Str, 0, 0)
+        result = mciSendString("open new Type waveaudio Alias recsound", "", 0, 0)
+        result = mciSendString("record recsound", "", 0, 0)
 
         Label_Recording.Text = "Recording..."
         Label_Recording.Visible = True
@@ -237,8 +229,6 @@ Partial Public Class FormModList
 
     Private Sub StopMapAudio()
         Dim result As Integer
-        Dim rStr As String
-        Dim outStr As String
 
         If isRecording Then
             isRecording = False
@@ -246,13 +236,8 @@ Partial Public Class FormModList
             ' Save must come before close, since the recording exists only in the recsound device
             ' until saved. Quotes keep a path with spaces as one argument. The file name comes
             ' from CurrentMod at stop time, not from when recording began.
-            rStr = "save recsound " & Chr(34) & GetMapAudioFileName() & Chr(34)
-            outStr = ""
-            result = mciSendString(rStr, outStr, 0, 0)
-
-            outStr = "close recsound"
-            rStr = ""
-            result = mciSendString(outStr, rStr, 0, 0)
+            result = mciSendString("save recsound " & Chr(34) & GetMapAudioFileName() & Chr(34), "", 0, 0)
+            result = mciSendString("close recsound", "", 0, 0)
         End If
 
         isPlaying = False
@@ -480,7 +465,7 @@ Partial Public Class FormModList
     End Sub
 
     Private Sub DataGridView_Maps_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView_Maps.CellContentClick
-        Dim str = getModNameFromList("").ToString
+        Dim str = getModNameFromList("")
 
         GetSelectedModData(str)
     End Sub

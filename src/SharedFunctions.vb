@@ -25,7 +25,7 @@ Module SharedFunctions
     Public Function ReadAppNews(language As String) As String
         ' The file name is built from the culture string for the language, for example
         ' "news.<culture>.txt", looked up in the current working directory.
-        Dim filenews As String = "news." & ResourceTools.GetCultureString(language).ToString() & ".txt"
+        Dim filenews As String = "news." & ResourceTools.GetCultureString(language) & ".txt"
         Dim ret As String
         Try
             ' A missing or unreadable news file yields an empty string, never Nothing.
@@ -124,7 +124,7 @@ Module SharedFunctions
             For Each File As String In My.Computer.FileSystem.GetFiles(path)
                 Dim fileEstensione As String
                 Dim parti() As String = Split(File, ".")
-                fileEstensione = parti(parti.Length - 1).ToString
+                fileEstensione = parti(parti.Length - 1)
                 If fileEstensione = "ff" Or fileEstensione = "iwd" Then
                     Return True
                 End If
@@ -141,7 +141,7 @@ Module SharedFunctions
             ' Text after the last dot. A name with no dot comes back whole, and "a.tar.gz" gives
             ' "gz".
             Dim parti() As String = Split(fileName, ".")
-            estensione = parti(parti.Length - 1).ToString
+            estensione = parti(parti.Length - 1)
         Catch ex As Exception
             estensione = ""
         End Try
@@ -336,8 +336,7 @@ Module SharedFunctions
     Public Function db2data(datadb As String) As String
         ' Positions 7-8 become the day, 5-6 the month and 3-4 the year. Input shorter than 8
         ' characters throws.
-        Dim s As String = datadb.Substring(6, 2) & "/" & datadb.Substring(4, 2) & "/" & datadb.Substring(2, 2)
-        Return s
+        Return datadb.Substring(6, 2) & "/" & datadb.Substring(4, 2) & "/" & datadb.Substring(2, 2)
     End Function
 
     ' AAAAMMGG to date object
@@ -396,8 +395,7 @@ Module SharedFunctions
 
     Public Function html_getMapListFooter() As String
 
-        Dim output As String = "</table></body></html>"
-        Return output
+        Return "</table></body></html>"
     End Function
 
     ' --------------------------------------------------

@@ -8,8 +8,7 @@ Module conversionTools
         ' Every apostrophe becomes &#39;. A null string throws here.
         If stringa.Contains("'") Then
 
-            Dim returning As String = stringa.Replace("'", "&#39;")
-            Return returning
+            Return stringa.Replace("'", "&#39;")
 
         Else
 
@@ -26,8 +25,7 @@ Module conversionTools
         ' back as an apostrophe.
         If stringa.Contains("&#39;") Then
 
-            Dim returning As String = stringa.Replace("&#39;", "'")
-            Return returning
+            Return stringa.Replace("&#39;", "'")
 
         Else
 
@@ -126,7 +124,7 @@ Module conversionTools
             End If
             ' Builds yyyyMMddHHmmss. The year is not padded, so it is four digits only from year
             ' 1000 onward, which the fixed positions in DateConvert_DbToDate rely on.
-            Return CStr(datetime.Year & mese & giorno & ora & minuti & secondi)
+            Return datetime.Year & mese & giorno & ora & minuti & secondi
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

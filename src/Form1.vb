@@ -232,7 +232,6 @@ Public Class Form1
                 Return
                 ' in case of error we ask admin permissions
 batch:
-                Dim drv As String = Mid(TextBox_Cod_Folder.Text, 1, 2)
                 ' TIMEOUT /NOBREAK keeps the console open for 20 seconds so the user can read the
                 ' copy result.
                 Dim bat As String = vbNewLine & "@ECHO OFF" & vbNewLine & "CLS" & vbNewLine & "copy """ & appPath("d3d9.dll") & """ """ & codRootFolder & """" & vbNewLine & "echo." & vbNewLine & "echo " & My.Resources.Strings.T4M_batch_if_no_errors & vbNewLine & "echo." & vbNewLine & "echo " & My.Resources.Strings.T4M_batch_if_errors & vbNewLine & "echo " & codRootFolder & vbNewLine & "echo." & vbNewLine & "echo " & My.Resources.Strings.T4M_batch_exit & vbNewLine & "echo." & vbNewLine & "TIMEOUT /T 20 /NOBREAK"

@@ -6,10 +6,6 @@ Imports System.Threading
 Partial Public Class FormModList
     Inherits System.Windows.Forms.Form
 
-#Region "Variables"
-
-#End Region
-
 #Region "Main screen"
 
     Private Sub Button_List_Map_Txt_MouseLeave(sender As Object, e As EventArgs) Handles Button_List_Map_Txt.MouseLeave

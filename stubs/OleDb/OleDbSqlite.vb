@@ -12,10 +12,6 @@ Namespace Global.System.Data.OleDb
 
         Friend ReadOnly Inner As SqliteConnection
 
-        Public Sub New()
-            Inner = New SqliteConnection()
-        End Sub
-
         Public Sub New(connectionString As String)
             Dim m As Match = Regex.Match(connectionString, "Data Source=([^;]*)", RegexOptions.IgnoreCase)
             ' The program joins its paths with "\"; the native SQLite library wants "/".

@@ -141,7 +141,6 @@ Module DatabaseTools
             Dim colName As String
             Dim Sql As String
             Dim myReader As OleDbDataReader
-            Dim found = False
 
             Sql = "SELECT * FROM mods WHERE nome=@nome ORDER BY id ASC"
             colName = "nome"

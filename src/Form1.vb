@@ -1169,14 +1169,14 @@ batch:
     ''' ms, per cycle.
     ''' </summary>
     Private Sub Timer_motd_Tick(sender As Object, e As EventArgs) Handles Timer_motd.Tick
-        Dim l As String = motd_message & Space(40)
+        Dim scrollText As String = motd_message & Space(40)
         Dim max_len As Integer = 75
         motd_char_count = motd_char_count + 1
-        Label_motd.Text = Mid(l, 1, motd_char_count)
+        Label_motd.Text = Mid(scrollText, 1, motd_char_count)
         ' cut visible text if > max_len
         If Len(Label_motd.Text) >= max_len Then Label_motd.Text = Microsoft.VisualBasic.Right(Label_motd.Text, (max_len - 1))
         ' check for end
-        If (motd_char_count = Len(l)) Then
+        If (motd_char_count = Len(scrollText)) Then
             ' reset string
             Label_motd.Text = ""
             motd_char_count = 0

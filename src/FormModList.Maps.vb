@@ -5,7 +5,6 @@ Partial Public Class FormModList
 
     Private Sub PopulateDataGridView_Maps(search As Boolean)
         Dim NomeMod As String
-        Dim MapList As New ArrayList()
 
         DataGridView_Maps.Rows.Clear()
 
@@ -26,10 +25,7 @@ Partial Public Class FormModList
             Exit Sub
         End If
 
-        Dim Selected_index As Integer
         Dim keepMod As Boolean = True
-
-        Selected_index = 0
 
         'scrolling maps from our array list.
         For x = 0 To ModsArray.Count - 1
